@@ -1,0 +1,194 @@
+Public Class lDispCh
+
+    Dim LocalDuration As Integer = 0
+    Dim LocalChannels As Integer = 0
+    Dim TempData As Integer
+    Dim DataBlock As String = ""
+    Dim TempBlock As String = ""
+
+    Private Sub hsBuzzerDuration_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles hsBuzzerDuration.Scroll
+
+        If hsBuzzerDuration.Value < 10 Then
+            ' Str drops the leading zero and adds a leading space, so a value of 5 gives " .5";
+            ' Trim and the "0" prefix turn it into "0.5S".
+            lBuzzerDuration.Text = "0" & Trim(Str(Convert.ToSingle(hsBuzzerDuration.Value) / 10)) & "S"
+        Else
+            ' From 10 up, Str's leading space is kept, so 25 shows as " 2.5S".
+            lBuzzerDuration.Text = Str(Convert.ToSingle(hsBuzzerDuration.Value) / 10) & "S"
+        End If
+
+    End Sub
+
+    Private Sub bBuzzerAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuzzerAuto.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+        ' The scroll value counts tenths of a second, so 25 sends 2.5.
+        PictureBoxManipulator.SetBuzzerDuration(Convert.ToSingle(hsBuzzerDuration.Value) / 10)
+
+    End Sub
+
+    Private Sub bBuzzerOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuzzerOn.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+        PictureBoxManipulator.SetBuzzerState(True)
+
+    End Sub
+
+    Private Sub bBuzzerOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuzzerOff.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+        PictureBoxManipulator.SetBuzzerState(False)
+
+    End Sub
+
+    Private Sub bButtonBeep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bButtonBeep.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+        PictureBoxManipulator.SetBuzzerOnAutoOff()
+
+    End Sub
+
+    Private Sub fXPV6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        If hsBuzzerDuration.Value < 10 Then
+            lBuzzerDuration.Text = "0" & Trim(Str(Convert.ToSingle(hsBuzzerDuration.Value) / 10)) & "S"
+        Else
+            lBuzzerDuration.Text = Str(Convert.ToSingle(hsBuzzerDuration.Value) / 10) & "S"
+        End If
+        lSamplePeriod.Text = Str(Convert.ToSingle(hsSamplePeriod.Value)) & "mS"
+
+        PCB_Options = "12578ACEHIKMORSU"
+
+    End Sub
+
+    Private Sub lCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lCancel.Click
+        Me.Close()
+    End Sub
+
+    Private Sub bGetSwAndTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bGetSwAndTime.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        PictureBoxManipulator.RequestSwAndTime()
+
+    End Sub
+
+    Private Sub bStartTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bStartTimer.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        PictureBoxManipulator.StartTimer()
+
+    End Sub
+
+    Private Sub bStopTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bStopTimer.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        PictureBoxManipulator.StopTimer()
+
+    End Sub
+
+    Private Sub bSamplePeriod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSamplePeriod.Click
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        PictureBoxManipulator.SetSamplePeriod(hsSamplePeriod.Value)
+
+
+    End Sub
+
+    Private Sub hsSamplePeriod_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles hsSamplePeriod.Scroll
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        lSamplePeriod.Text = Str(Convert.ToSingle(hsSamplePeriod.Value)) & "mS"
+
+        Dim FreqAsPeriod As Integer = PictureBoxManipulator.DataClamp(Convert.ToInt32(hsSamplePeriod.Value), 1, 255)
+        ' The clamp keeps the divisor between 1 and 255, so this never divides by zero. Integer
+        ' division truncates: 3 mS gives 333 samples per second, and 255 mS gives 3.
+        Dim Frequency As Integer = 1000 \ FreqAsPeriod
+
+        tbmS.Text = Convert.ToString(FreqAsPeriod)
+        tbSps.Text = Convert.ToString(Frequency)
+
+
+    End Sub
+
+    Private Sub btnSetChannels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetChannels.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        ' Reset before summing so that channels from a previous click do not carry over.
+        LocalChannels = 0
+
+        ' Each channel is one bit: #1=1, #2=2, #3=4, #4=8. For example, #1 and #3 together give 5.
+        If cbChannel1.Checked Then
+            LocalChannels += 1
+        End If
+        If cbChannel2.Checked Then
+            LocalChannels += 2
+        End If
+        If cbChannel3.Checked Then
+            LocalChannels += 4
+        End If
+        If cbChannel4.Checked Then
+            LocalChannels += 8
+        End If
+
+        'Take the incoming channels from user and set the valid flags.
+        TempData = PictureBoxManipulator.SetADChennelFlags(LocalChannels)
+
+        'Determine if no channels selected. If so, stop A/D operation,
+        'otherwise update the A/D configuration.
+        If (TempData And &HF0) = 0 Then
+            ' The &HCD command is sent only when the upper four bits of the returned flags are
+            ' clear.
+            PictureBoxManipulator.XPVn(&HCD, TempData)
+        End If
+
+    End Sub
+
+    Private Sub btnClearInput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearInput.Click
+
+        tbBinaryInput.Text = ""
+        DataBlock = ""
+
+    End Sub
+
+    Private Sub btnProcessData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcessData.Click
+
+        Dim PictureBoxManipulator As New XPVn_Support()
+
+        'If empty error.
+        If tbBinaryInput.Text = "" Then
+            System.Media.SystemSounds.Exclamation.Play()
+            Exit Sub
+        End If
+
+        DataBlock = ""
+        ' Each pass takes one comma-separated value as a character code and shortens the input
+        ' box. The box is empty when the loop ends.
+        While tbBinaryInput.Text.Length <> 0
+            TempBlock = PictureBoxManipulator.StringToChar(tbBinaryInput.Text, ",")
+
+            If PictureBoxManipulator.StringAfterChar(tbBinaryInput.Text, ",").Length <> 0 Then
+                DataBlock += Chr(Convert.ToInt32(TempBlock))
+                tbBinaryInput.Text = PictureBoxManipulator.StringAfterChar(tbBinaryInput.Text, ",")
+            Else
+                ' The last value has no comma after it, so the whole remaining text is converted.
+                DataBlock += Chr(Convert.ToInt32(tbBinaryInput.Text))
+                tbBinaryInput.Text = ""
+            End If
+
+        End While
+
+        ' The label and the output both use only the part of the block after the &HDD character.
+        TempBlock = PictureBoxManipulator.StringAfterChar(DataBlock, Chr(&HDD))
+        lblLength.Text = Convert.ToString(PictureBoxManipulator.StringAfterChar(DataBlock, Chr(&HDD)).Length)
+        tbDataOutput.Text = PictureBoxManipulator.ShowTransmittedData(TempBlock)
+
+
+    End Sub
+End Class
