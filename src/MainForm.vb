@@ -16,10 +16,12 @@ Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' timeGetTime returns milliseconds since Windows started; StartRun and TotalRun are in those
+    ''' timeGetTime returns milliseconds since the system started; StartRun and TotalRun are in those
     ''' units.
     ''' </summary>
-    Public Declare Function timeGetTime Lib "C:\WINDOWS\System32\winmm.dll" () As Integer
+    Public Shared Function timeGetTime() As Integer
+        Return Environment.TickCount
+    End Function
 
     ''' <summary>
     ''' Read timer, 30 ms in the designer. It passes StopOnBufferFull as the auto-stop flag.

@@ -1,0 +1,91 @@
+''' <summary>
+''' Runs the program's own forms in the test process: MainForm is My.Forms.MainForm, its timers
+''' run while Pump lets the message loop turn, and the unit is the stand-in named by XPVN_DEVICE.
+''' </summary>
+<Apartment(Threading.ApartmentState.STA)>
+Public MustInherit Class ProgramTest
+    Protected Shared ReadOnly StubFolder As String = IO.Path.GetFullPath(IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "..", "..", "..", "..", "..", "stubs"))
+
+    Protected Shared ReadOnly Property Form As MainForm
+        Get
+            Return WindowsApplication1.My.MyProject.Forms.MainForm
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Lets the message loop run until Condition holds or Seconds pass; returns Condition.
+    ''' </summary>
+    Protected Shared Function Pump(ByVal Seconds As Double, Optional ByVal Condition As Func(Of Boolean) = Nothing) As Boolean
+        Dim Until As DateTime = DateTime.Now.AddSeconds(Seconds)
+        While DateTime.Now < Until
+            Application.DoEvents()
+            If Condition IsNot Nothing AndAlso Condition() Then Return True
+            Threading.Thread.Sleep(5)
+        End While
+        Return Condition IsNot Nothing AndAlso Condition()
+    End Function
+
+    ''' <summary>
+    ''' Plugs in the unit described by an example file in stubs/ (Nothing unplugs it).
+    ''' </summary>
+    Protected Shared Sub PlugIn(ByVal ExampleFile As String)
+        Environment.SetEnvironmentVariable("XPVN_DEVICE", If(ExampleFile Is Nothing, Nothing, IO.Path.Combine(StubFolder, ExampleFile)))
+    End Sub
+
+    ''' <summary>
+    ''' Shows a fresh MainForm with no unit attached and saved settings at their defaults.
+    ''' </summary>
+    <SetUp>
+    Public Sub StartProgram()
+        Dim UserConfig As String = Configuration.ConfigurationManager.OpenExeConfiguration(Configuration.ConfigurationUserLevel.PerUserRoamingAndLocal).FilePath
+        If IO.File.Exists(UserConfig) Then IO.File.Delete(UserConfig)
+        WindowsApplication1.My.Settings.Reset()
+        PlugIn(Nothing)
+        Close_USB_Port()
+        WindowsApplication1.My.MyProject.Forms.MainForm = Nothing
+        Form.Show()
+        Pump(0.3)
+    End Sub
+
+    <TearDown>
+    Public Sub StopProgram()
+        For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Open.Close()
+        Next
+        WindowsApplication1.My.MyProject.Forms.MainForm = Nothing
+        PlugIn(Nothing)
+        Close_USB_Port()
+    End Sub
+
+    ''' <summary>
+    ''' Plugs in a unit and waits until the program has identified it.
+    ''' </summary>
+    Protected Shared Sub Connect(ByVal ExampleFile As String, Optional ByVal Seconds As Double = 30)
+        PlugIn(ExampleFile)
+        Assert.That(Pump(Seconds, Function() WasConnected), "the program did not connect to " & ExampleFile)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a menu item or button whose handler opens a modal dialog, runs Check on the dialog
+    ''' while it is shown, then closes it.
+    ''' </summary>
+    Protected Shared Sub WhileModal(ByVal Click As Action, ByVal Check As Action(Of Form))
+        Dim Watcher As New Timer With {.Interval = 50}
+        Dim Seen As Form = Nothing
+        AddHandler Watcher.Tick, Sub()
+                                     Dim Dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Modal)
+                                     If Dialog Is Nothing Then Exit Sub
+                                     Watcher.Stop()
+                                     Seen = Dialog
+                                     Try
+                                         Check(Dialog)
+                                     Finally
+                                         Dialog.Close()
+                                     End Try
+                                 End Sub
+        Watcher.Start()
+        Click()
+        Watcher.Dispose()
+        Assert.That(Seen, [Is].Not.Null, "no dialog was shown")
+    End Sub
+End Class
