@@ -58,6 +58,31 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>
+    ''' A copy of an example unit file in the test's own folder, with some keys changed, so a test
+    ''' can unplug it or ask for other behaviour.
+    ''' </summary>
+    Protected Shared Function UnitCopy(ByVal ExampleFile As String, ParamArray Changes() As String) As String
+        Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "xpvn_" & TestContext.CurrentContext.Test.Name & ".txt")
+        IO.File.WriteAllLines(Path, IO.File.ReadAllLines(IO.Path.Combine(StubFolder, ExampleFile)).Concat(Changes))
+        Return Path
+    End Function
+
+    ''' <summary>
+    ''' Collects what the stand-in unit prints while Action runs.
+    ''' </summary>
+    Protected Shared Function UnitOutput(ByVal Action As Action) As String
+        Dim Saved As IO.TextWriter = Console.Out
+        Dim Captured As New IO.StringWriter
+        Console.SetOut(Captured)
+        Try
+            Action()
+        Finally
+            Console.SetOut(Saved)
+        End Try
+        Return Captured.ToString()
+    End Function
+
+    ''' <summary>
     ''' Plugs in a unit and waits until the program has identified it.
     ''' </summary>
     Protected Shared Sub Connect(ByVal ExampleFile As String, Optional ByVal Seconds As Double = 30)

@@ -1,0 +1,83 @@
+''' <summary>
+''' The device jobs with the stand-in unit: the program's timers and state machine connect, and
+''' ReadDataStream reads the stream.
+''' </summary>
+Public Class UnitTests
+    Inherits ProgramTest
+
+    <Test>
+    Public Sub IdentifiesTheConfiguredXPV7()
+        Connect("xpv7_force2.txt")
+        Assert.That(Device, [Is].EqualTo(Force_2_200Hz))
+        Assert.That(Form.Text, Does.Contain("[Model: XPV7 Version: 2.5.07 S/N: 0042]"))
+        Assert.That(Form.tbDevicId.Text, [Is].EqualTo("Force 2  200Hz TREADMILL"))
+        Assert.That(Form.buttonStartStop.Enabled, [Is].True)
+    End Sub
+
+    <Test>
+    Public Sub IdentifiesTheXPV6AfterCyclingDownTo115kbps()
+        Connect("xpv6.txt", 90)
+        Assert.That(Device, [Is].EqualTo(XPV6))
+        Assert.That(DeviceBaudRate, [Is].EqualTo(115000))
+        Assert.That(Form.Text, Does.Contain("Version: 2.5 S/N: 1234007"))
+    End Sub
+
+    <Test>
+    Public Sub LiveUpdateShowsTheStreamedChannelAndZeroClearsIt()
+        Connect("xpv7_force2.txt")
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Pump(5, Function() Form.tbChannelData5.Text = "32512"), "channel 5 shows " & Form.tbChannelData5.Text)
+        Assert.That(Form.buttonStartStop.Text, [Is].EqualTo("Stop Data Stream"))
+        Assert.That(Pump(2, Function() Form.lRunStop.Text = Running))
+        Form.buttonZero.PerformClick()
+        Assert.That(Pump(2, Function() Form.tbChannelData5.Text = "0"), "zeroed channel 5 shows " & Form.tbChannelData5.Text)
+        Form.bClearZero.PerformClick()
+        Assert.That(Pump(2, Function() Form.tbChannelData5.Text = "32512"))
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Form.lRunStop.Text, [Is].EqualTo(Stopped))
+    End Sub
+
+    <Test>
+    Public Sub HeartRateAndTachoFollowTheHeartCodeWord()
+        Connect("xpv7_force2.txt")
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Pump(5, Function() Form.tbHeartRate.Text = "75 BPM"), "heart rate shows " & Form.tbHeartRate.Text)
+        Assert.That(Form.tbHeartRateStatus.Text, [Is].EqualTo("Transmitter Code = 5"))
+        Assert.That(Form.lTacho.Text, [Is].EqualTo("Tacho Count:"))
+        Assert.That(Form.tbTachoCount.Text, [Is].EqualTo("18"))
+    End Sub
+
+    <Test>
+    Public Sub TestSamplingRateCountsSamplesAndBadChecksums()
+        Connect(UnitCopy("xpv7_force2.txt", "badchecksum=10"))
+        AccessLevel = 2 : Form.UpdateMenuAccess(AccessLevel)
+        Form.cbLiveUpdate.Checked = False
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Pump(8, Function() Form.tbSampleMeasurement.Text <> "" AndAlso CInt(Form.tbSamplesCollected.Text) > 400), "samples collected: " & Form.tbSamplesCollected.Text)
+        Form.buttonStartStop.PerformClick()
+        Assert.That(CInt(Form.tbBadChecksumCount.Text), [Is].GreaterThan(0))
+        Assert.That(Val(Form.tbSampleMeasurement.Text), [Is].InRange(170, 230), Form.tbSampleMeasurement.Text)
+    End Sub
+
+    <Test>
+    Public Sub TheDtoAValueReachesTheUnit()
+        Connect("xpv7_force2.txt")
+        Dim Printed As String = UnitOutput(Sub()
+                                               Form.hsDAChannel.Value = 50
+                                               GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form.hsDAChannel, {New ScrollEventArgs(ScrollEventType.ThumbPosition, 50)})
+                                               Pump(0.5)
+                                           End Sub)
+        Assert.That(Printed, Does.Contain("D/A value 2048"))
+        Assert.That(Form.tbTxData.Text, Does.Contain("D2=2048<cr>"))
+    End Sub
+
+    <Test>
+    Public Sub UnpluggingReturnsToPollingAndPluggingInReconnects()
+        Dim Unit As String = UnitCopy("xpv7_force2.txt")
+        Connect(Unit)
+        IO.File.Move(Unit, Unit & ".away")
+        Assert.That(Pump(5, Function() Form.tbDevicId.Text = "NO USB DEVICE FOUND" AndAlso Not WasConnected), "device box shows " & Form.tbDevicId.Text)
+        IO.File.Move(Unit & ".away", Unit)
+        Assert.That(Pump(30, Function() WasConnected AndAlso Device = Force_2_200Hz), "not reconnected")
+    End Sub
+End Class
