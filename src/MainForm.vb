@@ -202,9 +202,9 @@ Public Class MainForm
             ' Only a clean read (status 0) may update the channel display. Any other status is
             ' still parsed, but with the display switched off.
             If ReadStatus = 0 Then
-                MyXPVn_Support.ParseOnFly(Device, ChannelDisplayEnable, AutoStop, OptionList(7), 0)
+                MyXPVn_Support.ParseOnFly(Device, ChannelDisplayEnable, AutoStop, OptionList(7), FlowStoppedStatus)
             Else
-                MyXPVn_Support.ParseOnFly(Device, False, AutoStop, OptionList(7), 0)
+                MyXPVn_Support.ParseOnFly(Device, False, AutoStop, OptionList(7), FlowStoppedStatus)
             End If
             ' FlowStoppedStatus 5 ends the stream from inside the read. StopStreaming's
             ' AlreadyStopped guard keeps its own nested read from stopping again.
@@ -1016,7 +1016,7 @@ Public Class MainForm
     '****************************************************************************************************
     ' Enable the channel if the checkbox is set
     '****************************************************************************************************
-    Private Sub cbChannelEnable1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbChannelEnable1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbChannelEnable1.CheckedChanged
         Dim LocalXPVn_Support As New XPVn_Support
         If LocalXPVn_Support.IsDeviceAnXPV6 Then
             ' ChEnStart holds one bit per channel, bit 0 for CH1. While a channel's bit is set,
@@ -1041,7 +1041,7 @@ Public Class MainForm
     '****************************************************************************************************
     ' Enable the channel if the checkbox is set 
     '****************************************************************************************************
-    Private Sub cbChannelEnable2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbChannelEnable2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbChannelEnable2.CheckedChanged
         Dim LocalXPVn_Support As New XPVn_Support
         If LocalXPVn_Support.IsDeviceAnXPV6 Then
 
@@ -1065,7 +1065,7 @@ Public Class MainForm
     '****************************************************************************************************
     ' Enable the channel if the checkbox is set 
     '****************************************************************************************************
-    Private Sub cbChannelEnable3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbChannelEnable3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbChannelEnable3.CheckedChanged
         Dim LocalXPVn_Support As New XPVn_Support
         If LocalXPVn_Support.IsDeviceAnXPV6 Then
             If ChEnStart And (1 << 2) Then
@@ -1088,7 +1088,7 @@ Public Class MainForm
     '****************************************************************************************************
     ' Enable the channel if the checkbox is set 
     '****************************************************************************************************
-    Private Sub cbChannelEnable4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbChannelEnable4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbChannelEnable4.CheckedChanged
         Dim LocalXPVn_Support As New XPVn_Support
         If LocalXPVn_Support.IsDeviceAnXPV6 Then
             If LocalXPVn_Support.IsDeviceAnXPV6 Then
@@ -1111,7 +1111,7 @@ Public Class MainForm
     '****************************************************************************************************
     ' Enable the channel if the checkbox is set 
     '****************************************************************************************************
-    Private Sub cbChannelEnable5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbChannelEnable5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbChannelEnable5.CheckedChanged
         ' Channel 5 has no bit in XPV6ADChannelFlags and is not saved.
         If cbChannelEnable5.Checked Then
             pbChannel5.Enabled = True

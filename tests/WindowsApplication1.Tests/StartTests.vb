@@ -11,9 +11,8 @@ Public Class StartTests
 
     <Test>
     Public Sub AboutShowsTheVersionAndTheAboutMessage()
-        WhileModal(Sub() Form.XPVTESTToolStripMenuItem.PerformClick(),
-                   Sub(Dialog)
-                       Dim Box As About = DirectCast(Dialog, About)
+        WhileModal(Of About)(Sub() Form.XPVTESTToolStripMenuItem.PerformClick(),
+                   Sub(Box)
                        Assert.That(Box.lVersion.Text, Does.Contain("2.8.10"))
                        Assert.That(Box.lAboutMessage.Text, [Is].EqualTo(AboutMessage))
                    End Sub)

@@ -32,8 +32,11 @@ Public MustInherit Class ProgramTest
         Environment.SetEnvironmentVariable("XPVN_DEVICE", If(ExampleFile Is Nothing, Nothing, IO.Path.Combine(StubFolder, ExampleFile)))
     End Sub
 
+    Private Shared ReadOnly Failures As New List(Of Exception)
+
     ''' <summary>
-    ''' Shows a fresh MainForm with no unit attached and saved settings at their defaults.
+    ''' Shows a fresh MainForm with no unit attached, the unit flags cleared as the program clears
+    ''' them, and saved settings at their defaults. An exception in any handler fails the test.
     ''' </summary>
     <SetUp>
     Public Sub StartProgram()
@@ -42,9 +45,18 @@ Public MustInherit Class ProgramTest
         WindowsApplication1.My.Settings.Reset()
         PlugIn(Nothing)
         Close_USB_Port()
+        Failures.Clear()
+        RemoveHandler Application.ThreadException, AddressOf Record
+        AddHandler Application.ThreadException, AddressOf Record
         WindowsApplication1.My.MyProject.Forms.MainForm = Nothing
+        Dim Support As New XPVn_Support
+        Support.ResetDeviceFlags()
         Form.Show()
         Pump(0.3)
+    End Sub
+
+    Private Shared Sub Record(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        Failures.Add(e.Exception)
     End Sub
 
     <TearDown>
@@ -55,6 +67,7 @@ Public MustInherit Class ProgramTest
         WindowsApplication1.My.MyProject.Forms.MainForm = Nothing
         PlugIn(Nothing)
         Close_USB_Port()
+        Assert.That(Failures, [Is].Empty, String.Join(vbLf, Failures.Select(Function(F) F.ToString())))
     End Sub
 
     ''' <summary>
@@ -91,14 +104,14 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>
-    ''' Clicks a menu item or button whose handler opens a modal dialog, runs Check on the dialog
-    ''' while it is shown, then closes it.
+    ''' Clicks a menu item or button whose handler opens a modal dialog of type T, runs Check on
+    ''' the dialog while it is shown, then closes it.
     ''' </summary>
-    Protected Shared Sub WhileModal(ByVal Click As Action, ByVal Check As Action(Of Form))
+    Protected Shared Sub WhileModal(Of T As Form)(ByVal Click As Action, ByVal Check As Action(Of T))
         Dim Watcher As New Timer With {.Interval = 50}
-        Dim Seen As Form = Nothing
+        Dim Seen As T = Nothing
         AddHandler Watcher.Tick, Sub()
-                                     Dim Dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Modal)
+                                     Dim Dialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(F) F.Modal)
                                      If Dialog Is Nothing Then Exit Sub
                                      Watcher.Stop()
                                      Seen = Dialog
@@ -111,6 +124,6 @@ Public MustInherit Class ProgramTest
         Watcher.Start()
         Click()
         Watcher.Dispose()
-        Assert.That(Seen, [Is].Not.Null, "no dialog was shown")
+        Assert.That(Seen, [Is].Not.Null, "no " & GetType(T).Name & " dialog was shown")
     End Sub
 End Class
