@@ -146,8 +146,9 @@ Public Class JobTests
                        Defaults.tbModel4.Text = "XPV9"
                        Defaults.bOk.PerformClick()
                    End Sub)
-        Assert.That(WindowsApplication1.My.Settings.ModNum4, [Is].EqualTo("XPV9"))
         Assert.That(Model(4), [Is].EqualTo("XPV9"))
+        WindowsApplication1.My.Settings.Reload()
+        Assert.That(WindowsApplication1.My.Settings.ModNum4, [Is].EqualTo("XPV9"))
     End Sub
 
     <Test>
