@@ -2930,7 +2930,8 @@ Public Class XPVn_Support
             Atod_Sample_Rate(0) = CInt(StringToChar(Trim(ReadBlock), ","))
             ' Channels 1 to 5 start from the default offsets and gains at the device's rate, the values
             ' the A/D Settings dialog shows.
-            If GetOption(15) Then XPV8ParameterInitialisation(Array.IndexOf(SampleRateXPV7String, CStr(Atod_Sample_Rate(0)))) Else XPV7ParameterInitialisation(Array.IndexOf(SampleRateXPV7String, CStr(Atod_Sample_Rate(0))))
+            Dim RateIndex As Integer = Array.IndexOf(SampleRateXPV7String, CStr(Atod_Sample_Rate(0)))
+            If GetOption(15) Then XPV8ParameterInitialisation(RateIndex) Else XPV7ParameterInitialisation(RateIndex)
             ReadBlock = StringAfterChar(ReadBlock, ",")
             Atod_Average(0) = CInt(Val(StringToChar(Trim(ReadBlock), ",")))
             ReadBlock = StringAfterChar(ReadBlock, ",")

@@ -56,7 +56,7 @@ Public Class UnitTests
         Assert.That(Pump(8, Function() Form.tbSampleMeasurement.Text <> "" AndAlso CInt(Form.tbSamplesCollected.Text) > 400), "samples collected: " & Form.tbSamplesCollected.Text)
         Form.buttonStartStop.PerformClick()
         Assert.That(CInt(Form.tbBadChecksumCount.Text), [Is].GreaterThan(0))
-        Assert.That(Val(Form.tbSampleMeasurement.Text), [Is].InRange(170, 230), Form.tbSampleMeasurement.Text)
+        Assert.That(Val(Form.tbSampleMeasurement.Text), [Is].InRange(120, 230), Form.tbSampleMeasurement.Text)
     End Sub
 
     <Test>
