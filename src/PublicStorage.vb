@@ -248,7 +248,7 @@ Public XPV6BlockLength As Int32
 Public LastHeartRateStatus As Int32                                 'Allows receipt of updated status only
 Public LastTachoStatus As Int64                                  'Stores last tacho update to avoid repeated updates
 Public HeartCodeData As UInt16                                      'Last heart code word whose top nibble is 5, else 0
-Public HeartCodeTemp As UInt16                                      'Heart code word as received, before its check
+Public HeartCodeTemp As UInt32                                      'Heart code word as received, before its check
 Public TextBoxVisibility As Int32                                   'Contains current visibility of controls
 Public TreadmillOffset As Int32                                     'Define an offset for M to save having to adjust for Graph channel 2
 Public XPVTEXTHeight As Int32                                       'Number of lines of text written to XPVTEXTBOX

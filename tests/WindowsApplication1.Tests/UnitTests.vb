@@ -20,6 +20,18 @@ Public Class UnitTests
         Assert.That(Device, [Is].EqualTo(XPV6))
         Assert.That(DeviceBaudRate, [Is].EqualTo(115000))
         Assert.That(Form.Text, Does.Contain("Version: 2.5 S/N: 1234007"))
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Pump(5, Function() Form.tbChannelData4.Text = "1024"), "channel 4 shows " & Form.tbChannelData4.Text)
+        Assert.That(Form.tbChannelData1.Text, [Is].EqualTo("256"))
+    End Sub
+
+    <Test>
+    Public Sub LiveUpdateReadsTheShortPacketsOfA1000HzUnit()
+        Connect(UnitCopy("xpv7_force2.txt", "options=02469BDEHILMORSU", "rate=1000", "calibration=9,4,9,4,9,4,9,4,9,4,1200,1"))
+        Assert.That(Device, [Is].EqualTo(Force_2_1000Hz))
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Pump(5, Function() Form.tbChannelData5.Text = "32512"), "channel 5 shows " & Form.tbChannelData5.Text)
+        Assert.That(Pump(2, Function() Form.tbHeartRateStatus.Text = "Transmitter Code = 5"))
     End Sub
 
     <Test>
