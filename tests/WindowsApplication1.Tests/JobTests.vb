@@ -103,8 +103,10 @@ Public Class JobTests
                                                Panel.cbChannel1.Checked = True : Panel.cbChannel2.Checked = False : Panel.cbChannel3.Checked = True : Panel.cbChannel4.Checked = False
                                                Panel.btnSetChannels.PerformClick()
                                                Pump(0.3)
+                                               ScrollTo(Form.hsDAChannel, 50)
+                                               Pump(0.3)
                                            End Sub)
-        For Each Expected As String In {"buzzer on", "buzzer off", "buzzer on, auto off", "buzzer on for 0.1 s", "timer started", "timer stopped", "sample period 2 ms", "channels 5 at"}
+        For Each Expected As String In {"buzzer on", "buzzer off", "buzzer on, auto off", "buzzer on for 0.1 s", "timer started", "timer stopped", "sample period 2 ms", "channels 5 at", "D/A value 128"}
             Assert.That(Printed, Does.Contain(Expected))
         Next
         Assert.That(Form.tbSystemInformation.Text, Does.Contain("<0xDC><0x1>"))

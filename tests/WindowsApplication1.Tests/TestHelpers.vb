@@ -36,7 +36,7 @@ Public MustInherit Class ProgramTest
 
     ''' <summary>
     ''' Shows a fresh MainForm with no unit attached, the unit flags cleared as the program clears
-    ''' them, and saved settings at their defaults. An exception in any handler fails the test.
+    ''' them, the D/A value as at start, and saved settings at their defaults. An exception in any handler fails the test.
     ''' </summary>
     <SetUp>
     Public Sub StartProgram()
@@ -51,6 +51,7 @@ Public MustInherit Class ProgramTest
         WindowsApplication1.My.MyProject.Forms.MainForm = Nothing
         Dim Support As New XPVn_Support
         Support.ResetDeviceFlags()
+        DtoAValue = -1 : LastDtoAValue = -1
         Form.Show()
         Pump(0.3)
     End Sub
@@ -94,6 +95,14 @@ Public MustInherit Class ProgramTest
         End Try
         Return Captured.ToString()
     End Function
+
+    ''' <summary>
+    ''' Moves a scroll bar as a user drags it, raising its Scroll event.
+    ''' </summary>
+    Protected Shared Sub ScrollTo(ByVal Bar As ScrollBar, ByVal Value As Integer)
+        Bar.Value = Value
+        GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Bar, {New ScrollEventArgs(ScrollEventType.ThumbPosition, Value)})
+    End Sub
 
     ''' <summary>
     ''' Plugs in a unit and waits until the program has identified it.

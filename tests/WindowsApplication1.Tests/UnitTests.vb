@@ -75,8 +75,7 @@ Public Class UnitTests
     Public Sub TheDtoAValueReachesTheUnit()
         Connect("xpv7_force2.txt")
         Dim Printed As String = UnitOutput(Sub()
-                                               Form.hsDAChannel.Value = 50
-                                               GetType(ScrollBar).GetMethod("OnScroll", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form.hsDAChannel, {New ScrollEventArgs(ScrollEventType.ThumbPosition, 50)})
+                                               ScrollTo(Form.hsDAChannel, 50)
                                                Pump(0.5)
                                            End Sub)
         Assert.That(Printed, Does.Contain("D/A value 2048"))
