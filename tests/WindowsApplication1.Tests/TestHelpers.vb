@@ -36,7 +36,8 @@ Public MustInherit Class ProgramTest
 
     ''' <summary>
     ''' Shows a fresh MainForm with no unit attached, the unit flags cleared as the program clears
-    ''' them, the D/A value as at start, and saved settings at their defaults. An exception in any handler fails the test.
+    ''' them, the D/A value as at start, and saved settings at their defaults. An exception in any
+    ''' handler fails the test.
     ''' </summary>
     <SetUp>
     Public Sub StartProgram()
@@ -72,7 +73,7 @@ Public MustInherit Class ProgramTest
     End Sub
 
     ''' <summary>
-    ''' A copy of an example unit file in the test's own folder, with some keys changed, so a test
+    ''' A copy of an example unit file in the temporary folder, with keys added or changed, so a test
     ''' can unplug it or ask for other behaviour.
     ''' </summary>
     Protected Shared Function UnitCopy(ByVal ExampleFile As String, ParamArray Changes() As String) As String
