@@ -86,7 +86,8 @@ Public Class FTDI
     ''' Rates below 300 are refused and the link keeps its rate.
     ''' </summary>
     Public Function SetBaudRate(ByVal BaudRate As UInteger) As FT_STATUS
-        If Link() <> FT_STATUS.FT_OK Then Return Link()
+        Dim Status As FT_STATUS = Link()
+        If Status <> FT_STATUS.FT_OK Then Return Status
         If BaudRate < 300 Then Return FT_STATUS.FT_INVALID_BAUD_RATE
         Unit.LinkBaudRate = CInt(BaudRate)
         Return FT_STATUS.FT_OK
@@ -97,18 +98,21 @@ Public Class FTDI
     End Function
 
     Public Function SetDTR(ByVal Enable As Boolean) As FT_STATUS
-        If Link() = FT_STATUS.FT_OK Then Unit.SetResetLine(Enable)
-        Return Link()
+        Dim Status As FT_STATUS = Link()
+        If Status = FT_STATUS.FT_OK Then Unit.SetResetLine(Enable)
+        Return Status
     End Function
 
     Public Function Purge(ByVal purgemask As UInteger) As FT_STATUS
-        If Link() = FT_STATUS.FT_OK AndAlso (purgemask And FT_PURGE.FT_PURGE_RX) <> 0 Then Unit.PurgeReceived()
-        Return Link()
+        Dim Status As FT_STATUS = Link()
+        If Status = FT_STATUS.FT_OK AndAlso (purgemask And FT_PURGE.FT_PURGE_RX) <> 0 Then Unit.PurgeReceived()
+        Return Status
     End Function
 
     Public Function Write(ByVal dataBuffer() As Byte, ByVal numBytesToWrite As Integer, ByRef numBytesWritten As UInteger) As FT_STATUS
         numBytesWritten = 0
-        If Link() <> FT_STATUS.FT_OK Then Return Link()
+        Dim Status As FT_STATUS = Link()
+        If Status <> FT_STATUS.FT_OK Then Return Status
         For Index As Integer = 0 To numBytesToWrite - 1
             Unit.Receive(dataBuffer(Index))
         Next
@@ -118,14 +122,16 @@ Public Class FTDI
 
     Public Function GetRxBytesAvailable(ByRef RxQueue As UInteger) As FT_STATUS
         RxQueue = 0
-        If Link() <> FT_STATUS.FT_OK Then Return Link()
+        Dim Status As FT_STATUS = Link()
+        If Status <> FT_STATUS.FT_OK Then Return Status
         RxQueue = CUInt(Unit.Available())
         Return FT_STATUS.FT_OK
     End Function
 
     Public Function Read(ByVal dataBuffer() As Byte, ByVal numBytesToRead As UInteger, ByRef numBytesRead As UInteger) As FT_STATUS
         numBytesRead = 0
-        If Link() <> FT_STATUS.FT_OK Then Return Link()
+        Dim Status As FT_STATUS = Link()
+        If Status <> FT_STATUS.FT_OK Then Return Status
         numBytesRead = CUInt(Unit.Take(dataBuffer, CInt(numBytesToRead)))
         Return FT_STATUS.FT_OK
     End Function
