@@ -216,20 +216,19 @@ Public Class DeviceInformation
                     Utility.XPV7ParameterInitialisation(11)
                 End If
             Else
-                ' The extended model takes its label from Model(3). All three rates call
-                ' XPV8ParameterInitialisation(0), so only the label text differs.
+                ' The extended model takes its label from Model(3).
                 cbOptionST.Text = Model(3)
                 If (cbOptionQR.Checked = False) Then
                     If (cbOptionMN.Checked = False) Then
                         cbOptionQR.Text = "200Hz"
-                        Utility.XPV8ParameterInitialisation(0)
+                        Utility.XPV8ParameterInitialisation(8)
                     Else
                         cbOptionQR.Text = "600Hz"
-                        Utility.XPV8ParameterInitialisation(0)
+                        Utility.XPV8ParameterInitialisation(10)
                     End If
                 Else
                     cbOptionQR.Text = "1000Hz"
-                    Utility.XPV8ParameterInitialisation(0)
+                    Utility.XPV8ParameterInitialisation(11)
                 End If
 
             End If

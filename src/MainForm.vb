@@ -62,11 +62,12 @@ Public Class MainForm
             'Reset zero values and LastTachoStatus if the device changes
             '-------------------------------------------------------------------------------------------------------
             ClearZeroValues()
+            ' -5 means no device. The flags are cleared before the title is set, so the title
+            ' reads NOT FOUND. Polling continues and the USB information menu stays disabled.
+            If Device = -5 Then MyXPVn_Support.ResetDeviceFlags()
             SetXPVTEXTFromDevice(Device)
-            ' -5 means no device. Polling continues and the USB information menu stays disabled.
             If Device = -5 Then
                 lRunStop.Text = ShowRunning(False, Device, True)
-                MyXPVn_Support.ResetDeviceFlags()
                 USBConnectionTimer.Enabled = True
                 USBToolStripMenuItem.Enabled = False
             Else
@@ -793,8 +794,8 @@ Public Class MainForm
             Case 3
                 cbChannelEnable1.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
-                XPV6ADChannelFlags = 1
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                XPV6ADChannelFlags = 1
                 If (XPV6ADChannelFlags And &H1) = 1 Then
                     cbChannelEnable1.Checked = True
                 Else
@@ -821,8 +822,8 @@ Public Class MainForm
             Case 4
                 cbChannelEnable1.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
-                XPV6ADChannelFlags = 3
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                XPV6ADChannelFlags = 3
                 If (XPV6ADChannelFlags And &H1) = 1 Then
                     cbChannelEnable1.Checked = True
                 Else

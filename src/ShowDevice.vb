@@ -2,7 +2,6 @@ Public Class ShowDevice
 
     Private Sub ShowDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim iso As New XPVn_Support
-        iso.InitialiseDefaultData()
         ' At load the box still holds its "Select a Product" text, so the code shown is for that
         ' text. Str puts a leading space before non-negative numbers.
         lDeviceNumber.Text = Str(iso.GetProductCode(cbbProduct.Text))

@@ -158,6 +158,10 @@ Public Class XPVn_Support
         ProductName(11) = "Force 2, 1000Hz"
         ProductName(12) = "Force 3, 1000Hz"
         ProductName(13) = "Curve 3, 1000Hz"
+        ProductName(14) = "400S XPV8, 1000Hz"
+        ProductName(15) = "Force 2 XPV8, 1000Hz"
+        ProductName(16) = "Force 3 XPV8, 1000Hz"
+        ProductName(17) = "Curve 3 XPV8, 1000Hz"
 
         '////////////////////////////////////////////////////////////////////////////////////////
         'Fill String Arrays
