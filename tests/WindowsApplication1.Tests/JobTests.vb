@@ -89,6 +89,15 @@ Public Class JobTests
     End Sub
 
     <Test>
+    Public Sub ADSettingsOpensAfterEditIsCancelledOnAnXPV8()
+        Connect("xpv8_force2.txt")
+        Access(4)
+        WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(), Sub(Edit) Edit.bCanel.PerformClick())
+        WhileModal(Of ADSettings)(Sub() Form.ADSettingsToolStripMenuItem.PerformClick(),
+                   Sub(Settings) Assert.That(Settings.tbSamplesMAX1402.Text, [Is].EqualTo("1200")))
+    End Sub
+
+    <Test>
     Public Sub XPV6PanelDrivesTheUnit()
         Dim Panel As lDispCh = Nothing
         Dim Printed As String = UnitOutput(Sub()
@@ -132,11 +141,15 @@ Public Class JobTests
     End Sub
 
     <Test>
-    Public Sub ShowDeviceCodeGivesTheProductsCode()
+    Public Sub ShowDeviceCodeGivesTheProductsCodeAndLeavesTheStreamAlone()
+        Connect(UnitCopy("xpv7_force2.txt", "options=02469BDEHILMOQSU"))
         Form.ShowDeviceCodeToolStripMenuItem.PerformClick()
         Dim Code As ShowDevice = WindowsApplication1.My.MyProject.Forms.ShowDevice
         Code.cbbProduct.SelectedItem = "Force 2, 200Hz"
         Assert.That(Code.lDeviceNumber.Text, [Is].EqualTo(" 5"))
+        Code.btnOk.PerformClick()
+        Form.buttonStartStop.PerformClick()
+        Assert.That(Pump(5, Function() Form.tbChannelData5.Text = "32512"), "channel 5 shows " & Form.tbChannelData5.Text)
     End Sub
 
     <Test>
@@ -162,6 +175,10 @@ Public Class JobTests
         Assert.That(Device, [Is].EqualTo(XPV6KMS))
         Assert.That(Form.KMSToolStripMenuItem.Checked, [Is].True)
         Assert.That(Form.GeneralToolStripMenuItem.Checked, [Is].False)
+        Assert.That(WindowsApplication1.My.Settings.XPV6Channels, [Is].EqualTo(1))
+        Assert.That(Form.cbChannelEnable2.Checked, [Is].False)
+        Form.BMSToolStripMenuItem.PerformClick()
+        Assert.That(WindowsApplication1.My.Settings.XPV6Channels, [Is].EqualTo(3))
     End Sub
 
     <Test>

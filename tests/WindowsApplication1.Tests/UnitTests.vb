@@ -15,6 +15,14 @@ Public Class UnitTests
     End Sub
 
     <Test>
+    Public Sub IdentifiesTheXPV8()
+        Connect("xpv8_force2.txt")
+        Assert.That(Device, [Is].EqualTo(Force_2_1000Hz_XPV8))
+        Assert.That(Form.Text, Does.Contain("[Model: XPV8 Version: 2.5.07 S/N: 0043]"))
+        Assert.That(Form.tbDevicId.Text, [Is].EqualTo("Force 2 XPV8  1000Hz TREADMILL"))
+    End Sub
+
+    <Test>
     Public Sub IdentifiesTheXPV6AfterCyclingDownTo115kbps()
         Connect("xpv6.txt", 90)
         Assert.That(Device, [Is].EqualTo(XPV6))
@@ -41,6 +49,7 @@ Public Class UnitTests
         Assert.That(Pump(5, Function() Form.tbChannelData5.Text = "32512"), "channel 5 shows " & Form.tbChannelData5.Text)
         Assert.That(Form.buttonStartStop.Text, [Is].EqualTo("Stop Data Stream"))
         Assert.That(Pump(2, Function() Form.lRunStop.Text = Running))
+        Assert.That(Form.lRunStop.Bounds.IntersectsWith(Form.MenuStrip1.Bounds), [Is].False, "the menu strip covers the label")
         Form.buttonZero.PerformClick()
         Assert.That(Pump(2, Function() Form.tbChannelData5.Text = "0"), "zeroed channel 5 shows " & Form.tbChannelData5.Text)
         Form.bClearZero.PerformClick()
@@ -88,6 +97,7 @@ Public Class UnitTests
         Connect(Unit)
         IO.File.Move(Unit, Unit & ".away")
         Assert.That(Pump(5, Function() Form.tbDevicId.Text = "NO USB DEVICE FOUND" AndAlso Not WasConnected), "device box shows " & Form.tbDevicId.Text)
+        Assert.That(Form.Text, Does.Contain("Interface Unit [NOT FOUND]"))
         IO.File.Move(Unit & ".away", Unit)
         Assert.That(Pump(30, Function() WasConnected AndAlso Device = Force_2_200Hz), "not reconnected")
     End Sub
