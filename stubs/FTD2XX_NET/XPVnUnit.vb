@@ -1,7 +1,8 @@
 ''' <summary>
 ''' STAND-IN XPVn unit (XPV6+, XPV7 or XPV8) that answers behind the FTDI stand-in, written from
 ''' what the program sends and parses. It is described by a key=value text file, read when the
-''' unit is opened (see the examples beside this folder). It answers only at its own baud rate
+''' unit is opened (see the examples beside this folder). The file is the unit's memory: what the
+''' program stores in the unit is written back into it. It answers only at its own baud rate
 ''' and while its reset line (DTR) is high; its replies become readable 16 ms after the command,
 ''' as over an FTDI link with its latency timer. Each command it acts on is written to standard
 ''' output. It is no real unit: a real installation has one on the USB port.
@@ -28,15 +29,23 @@ Public Class XPVnUnit
     Private TimerRunning As Boolean
 
     Public LinkBaudRate As Integer
+    Private ReadOnly Path As String
 
     Public Sub New(ByVal Path As String)
+        Me.Path = Path
         For Each Line As String In IO.File.ReadAllLines(Path)
-            If Line.Contains("=") And Not Line.StartsWith("#") Then
-                Settings(Line.Substring(0, Line.IndexOf("=")).Trim()) = Line.Substring(Line.IndexOf("=") + 1).Trim()
-            End If
+            If KeyOf(Line) IsNot Nothing Then Settings(KeyOf(Line)) = Line.Substring(Line.IndexOf("=") + 1).Trim()
         Next
         Log("opened " & Path)
     End Sub
+
+    ''' <summary>
+    ''' The key of a key=value line of the unit's file; Nothing for a comment or any other line.
+    ''' </summary>
+    Private Shared Function KeyOf(ByVal Line As String) As String
+        If Not Line.Contains("=") Or Line.StartsWith("#") Then Return Nothing
+        Return Line.Substring(0, Line.IndexOf("=")).Trim()
+    End Function
 
     Private Function Value(ByVal Key As String, Optional ByVal DefaultValue As String = "") As String
         If Settings.ContainsKey(Key) Then Return Settings(Key)
@@ -147,9 +156,44 @@ Public Class XPVnUnit
                                  Value("writecount", "0"), Value("opmode", "0"), Value("damode", "0"), Value("extmode", "0"), Value("sysfault", "0"), Value("options")}) & ","
     End Function
 
+    ''' <summary>
+    ''' Keeps a value in the unit's memory: its line in the unit's file is replaced, or added.
+    ''' </summary>
     Private Sub Store(ByVal Key As String, ByVal Text As String, ByVal What As String)
         Settings(Key) = Text
+        Dim Lines As List(Of String) = IO.File.ReadAllLines(Path).ToList()
+        Dim Index As Integer = Lines.FindIndex(Function(Line) Key.Equals(KeyOf(Line), StringComparison.OrdinalIgnoreCase))
+        If Index < 0 Then Lines.Add(Key & "=" & Text) Else Lines(Index) = Key & "=" & Text
+        IO.File.WriteAllLines(Path, Lines)
         Log(What & " stored: " & Text)
+    End Sub
+
+    ''' <summary>
+    ''' Options 6 to 18 are the letters from 'A': an even letter ('A', 'C', ...) is off, the next one on.
+    ''' </summary>
+    Private Function OptionOn(ByVal Index As Integer) As Boolean
+        Dim Options As String = Value("options")
+        Return Options.Length >= Index AndAlso (Asc(Options(Index - 1)) - Asc("A")) Mod 2 = 1
+    End Function
+
+    ''' <summary>
+    ''' After new options are stored, the calibration and the A/D clock follow them as a configured
+    ''' unit's do: five offset/gain pairs with option 9, else four; 200 samples a second, 600 with
+    ''' option 12, 1000 with option 14 (whose calibration rate is 1200). Stored pairs are kept; a
+    ''' missing pair repeats the first.
+    ''' </summary>
+    Private Sub FollowOptions()
+        Dim Rate As Integer = If(OptionOn(14), 1000, If(OptionOn(12), 600, 200))
+        Dim Fields() As String = Value("calibration", "9,4,9,4").Split(","c)
+        Dim Stored As Integer = Fields.Length - 2
+        Dim Calibration As New List(Of String)
+        For Index As Integer = 0 To If(OptionOn(9), 10, 8) - 1
+            Calibration.Add(Fields(If(Index < Stored, Index, Index Mod 2)))
+        Next
+        Calibration.Add(CStr(If(Rate = 1000, 1200, Rate)))
+        Calibration.Add(If(Fields.Length > 2, Fields(Fields.Length - 1), "1"))
+        Store("calibration", String.Join(",", Calibration), "calibration")
+        Store("rate", CStr(Rate), "sample rate")
     End Sub
 
     Private Sub TextCommand(ByVal Line As String)
@@ -170,7 +214,7 @@ Public Class XPVnUnit
             Case "TR" : Log("tacho reset")
             Case "VM" : Store("model", Data, "model")
             Case "VT" : Store("manufacturer", Data, "trademark")
-            Case "VY" : Store("options", Data, "options")
+            Case "VY" : Store("options", Data, "options") : FollowOptions()
             Case "VV" : Store("version", Data, "version")
             Case "VS" : Store("serial", Data, "serial number")
             Case "VN" : Store("caldate", Data, "date")

@@ -38,10 +38,11 @@ Public Class JobTests
     End Sub
 
     <Test>
-    Public Sub EditWritesTheIdentityOfAnUnconfiguredUnitAndLogsIt()
+    Public Sub EditWritesTheIdentityOfAnUnconfiguredUnitAndLogsItAndTheUnitKeepsIt()
         Dim Log As String = SerialLog()
+        Dim Unit As String = UnitCopy("xpv7_empty.txt")
         Dim Printed As String = UnitOutput(Sub()
-                                               Connect(UnitCopy("xpv7_empty.txt"))
+                                               Connect(Unit)
                                                Access(4)
                                                Assert.That(Device, [Is].EqualTo(NotInitialised))
                                                WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(),
@@ -59,12 +60,17 @@ Public Class JobTests
         Dim Record As String = IO.File.ReadAllLines(Log)(1)
         Assert.That(Record, Does.StartWith(Date.Now.Year & Date.Now.Month.ToString("00") & "0042,2.5.07,XPV7,"))
         Assert.That(Record, Does.EndWith(",5"))
+        IO.File.Move(Unit, Unit & ".away")
+        Assert.That(Pump(5, Function() Not WasConnected), "the unit was not unplugged")
+        IO.File.Move(Unit & ".away", Unit)
+        Assert.That(Pump(30, Function() WasConnected AndAlso Device = Force_2_200Hz), "the unit did not come back as a Force 2, 200Hz: " & Form.Text)
+        Assert.That(Form.Text, Does.Contain("S/N: " & Record.Substring(6, 4) & "]"))
     End Sub
 
     <Test>
     Public Sub UnconfigureSendsWStarThenWX()
         Dim Printed As String = UnitOutput(Sub()
-                                               Connect("xpv7_force2.txt")
+                                               Connect(UnitCopy("xpv7_force2.txt"))
                                                Access(4)
                                                WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(),
                                                           Sub(Edit)
