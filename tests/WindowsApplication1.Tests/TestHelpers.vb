@@ -74,10 +74,12 @@ Public MustInherit Class ProgramTest
 
     ''' <summary>
     ''' A copy of an example unit file in the temporary folder, with keys added or changed, so a test
-    ''' can unplug it or ask for other behaviour.
+    ''' can unplug it (moving it to Path.away, which a failed run may have left) or ask for other
+    ''' behaviour.
     ''' </summary>
     Protected Shared Function UnitCopy(ByVal ExampleFile As String, ParamArray Changes() As String) As String
         Dim Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "xpvn_" & TestContext.CurrentContext.Test.Name & ".txt")
+        IO.File.Delete(Path & ".away")
         IO.File.WriteAllLines(Path, IO.File.ReadAllLines(IO.Path.Combine(StubFolder, ExampleFile)).Concat(Changes))
         Return Path
     End Function
