@@ -31,6 +31,7 @@ Public Class UnitTests
         Form.buttonStartStop.PerformClick()
         Assert.That(Pump(5, Function() Form.tbChannelData4.Text = "1024"), "channel 4 shows " & Form.tbChannelData4.Text)
         Assert.That(Form.tbChannelData1.Text, [Is].EqualTo("256"))
+        Assert.That(TotalBadPacketCount, [Is].EqualTo(0), "bad packets")
     End Sub
 
     <Test>
