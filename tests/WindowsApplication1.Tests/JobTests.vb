@@ -4,11 +4,6 @@
 Public Class JobTests
     Inherits ProgramTest
 
-    Private Shared Sub Access(ByVal Level As Integer)
-        AccessLevel = Level
-        Form.UpdateMenuAccess(AccessLevel)
-    End Sub
-
     ''' <summary>
     ''' A serial number log with one record, set as the program's SerialNumberLogFile.
     ''' </summary>

@@ -13,6 +13,14 @@ Public MustInherit Class ProgramTest
     End Property
 
     ''' <summary>
+    ''' Sets the access level as the password dialog does and updates the menus to it.
+    ''' </summary>
+    Protected Shared Sub Access(ByVal Level As Integer)
+        AccessLevel = Level
+        Form.UpdateMenuAccess(AccessLevel)
+    End Sub
+
+    ''' <summary>
     ''' Lets the message loop run until Condition holds or Seconds pass; returns Condition.
     ''' </summary>
     Protected Shared Function Pump(ByVal Seconds As Double, Optional ByVal Condition As Func(Of Boolean) = Nothing) As Boolean

@@ -72,7 +72,7 @@ Public Class UnitTests
     <Test>
     Public Sub TestSamplingRateCountsSamplesAndBadChecksums()
         Connect(UnitCopy("xpv7_force2.txt", "badchecksum=10"))
-        AccessLevel = 2 : Form.UpdateMenuAccess(AccessLevel)
+        Access(2)
         Form.cbLiveUpdate.Checked = False
         Form.buttonStartStop.PerformClick()
         Assert.That(Pump(8, Function() Form.tbSampleMeasurement.Text <> "" AndAlso CInt(Form.tbSamplesCollected.Text) > 400), "samples collected: " & Form.tbSamplesCollected.Text)
