@@ -293,7 +293,7 @@ Public Class XPVnUnit
             If Value("fault") <> "" AndAlso PacketsSent > CLng(Value("fault")) Then
                 Reply("#---!!!") : Streaming = False : Log("fault sent, stream stopped")
             ElseIf IsXPV6 Then
-                ' An XPV6 packet is the enabled channels' bytes, each closed by DDh.
+                ' An XPV6 packet is the enabled channels' bytes (high, low), then DDh.
                 Dim Packet As New List(Of Byte)
                 For Channel As Integer = 0 To 3
                     If (XPV6Flags And (1 << Channel)) <> 0 Then Packet.AddRange({CByte(Word(Channel) >> 8 And 15), CByte(Word(Channel) And 255)})
