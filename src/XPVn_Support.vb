@@ -2415,8 +2415,7 @@ Public Class XPVn_Support
         'XPV6 interception
         If XPV6Found AndAlso Not Run_Flag Then
             ' XPV6 command codes (192 to 206) go to XPV6Command only while not streaming. While
-            ' Run_Flag is set they reach no case below, though the device is still reopened and
-            ' Purge(2) still empties the input.
+            ' Run_Flag is set they reach no case below, though Purge(2) still empties the input.
             If Function_Type >= 192 And Function_Type < 207 Then
                 'NOT NEW 1 Byte only commands
                 XPV6Command(Function_Type, LocalBaudRate)
@@ -2429,9 +2428,10 @@ Public Class XPVn_Support
 
             End If
         End If
-        If Function_Type <> 90 Then
-            ' Every function type except 90 reopens the device at LocalBaudRate and makes it the
-            ' new DeviceBaudRate. For type 90 the second argument is the D/A value, not a rate.
+        If Function_Type <> 90 And (Function_Type < 192 Or Function_Type >= 207) Then
+            ' Every function type except 90 and the XPV6 codes reopens the device at LocalBaudRate
+            ' and makes it the new DeviceBaudRate. For those the second argument is the D/A value
+            ' or the XPV6 data, not a rate.
             Open_USB_Device(LocalBaudRate) : DeviceBaudRate = LocalBaudRate
         End If
 

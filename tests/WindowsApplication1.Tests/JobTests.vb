@@ -120,6 +120,7 @@ Public Class JobTests
             Assert.That(Printed, Does.Contain(Expected))
         Next
         Assert.That(Form.tbSystemInformation.Text, Does.Contain("<0xDC><0x1>"))
+        Assert.That(DeviceBaudRate, [Is].EqualTo(115000))
         Panel.tbBinaryInput.Text = "7,221,1,2,65"
         Panel.btnProcessData.PerformClick()
         Assert.That(Panel.lblLength.Text, [Is].EqualTo("3"))
