@@ -174,11 +174,12 @@ Public Class lDispCh
             TempBlock = PictureBoxManipulator.StringToChar(tbBinaryInput.Text, ",")
 
             If PictureBoxManipulator.StringAfterChar(tbBinaryInput.Text, ",").Length <> 0 Then
-                DataBlock += Chr(Convert.ToInt32(TempBlock))
+                DataBlock += Chr(CInt(Val(TempBlock)))
                 tbBinaryInput.Text = PictureBoxManipulator.StringAfterChar(tbBinaryInput.Text, ",")
             Else
-                ' The last value has no comma after it, so the whole remaining text is converted.
-                DataBlock += Chr(Convert.ToInt32(tbBinaryInput.Text))
+                ' No value follows a comma here, so the whole remaining text is converted. Val stops
+                ' at a trailing comma and reads an empty or non-numeric value as 0.
+                DataBlock += Chr(CInt(Val(tbBinaryInput.Text)))
                 tbBinaryInput.Text = ""
             End If
 

@@ -125,6 +125,9 @@ Public Class JobTests
         Panel.btnProcessData.PerformClick()
         Assert.That(Panel.lblLength.Text, [Is].EqualTo("3"))
         Assert.That(Panel.tbDataOutput.Text, [Is].EqualTo("<soh><stx>A"))
+        Panel.tbBinaryInput.Text = "7,221,1,2,65,"
+        Panel.btnProcessData.PerformClick()
+        Assert.That(Panel.tbDataOutput.Text, [Is].EqualTo("<soh><stx>A"))
     End Sub
 
     <Test>
