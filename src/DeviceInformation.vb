@@ -4,6 +4,9 @@ Option Explicit On
 ''' chosen, and writes the details to the device.
 ''' </summary>
 Public Class DeviceInformation
+    ' Set once the originals that Cancel restores are saved, so later refreshes keep them.
+    Private OriginalsSaved As Boolean
+
     Private Sub DeviceInformation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Utility As New XPVn_Support
         Me.Text = "Device Information -- " + Utility.GetDeviceName((Device))
@@ -34,6 +37,7 @@ Public Class DeviceInformation
         ' The option code labels start hidden, so this call decides whether they show.
         OptionCodeVisibility(DisplayOptionCodes)
 
+        OriginalsSaved = False
         InformationUpdate()
     End Sub
  
@@ -285,13 +289,14 @@ Public Class DeviceInformation
                     ' 4-character sequence built from characters 6–9 of the highest logged serial.
                     ' Both strings need at least 10 and 6 characters, or Substring throws.
                     tbSerialNumber.Text = NewSerialNumber.Substring(0, 6) + Utility.IncrementSerialNumber(SerialStrings(HighSnIndex).Substring(6, 4), SerialNumberAllocated)
-                    Last_Calibration_Date = Calibration_Date
-                    LastCopyrightYear = Copyright.Substring(19, 4)
+                    If Not OriginalsSaved Then Last_Calibration_Date = Calibration_Date
+                    If Not OriginalsSaved Then LastCopyrightYear = Copyright.Substring(19, 4)
                     CopyrightYear = Year.ToString             ' Break up
                     NewCopyright = Copyright.Substring(0, 19) + CopyrightYear + Copyright.Substring(23)   ' pop in a new date
                     ' LastCopyright, LastCopyrightYear and Last_Calibration_Date are saved before
-                    ' being replaced, so Cancel can put them back.
-                    LastCopyright = Copyright                'Save
+                    ' being replaced, on the first refresh only, so Cancel can put them back.
+                    If Not OriginalsSaved Then LastCopyright = Copyright                'Save
+                    OriginalsSaved = True
                     ' The date is day/month/year with zero-padded day and month. For example, 5
                     ' March gives "05/03/" followed by the year.
                     Calibration_Date = Day.ToString("00") + "/" + Month.ToString("00") + "/" + Year.ToString()

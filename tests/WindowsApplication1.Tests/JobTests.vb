@@ -63,6 +63,20 @@ Public Class JobTests
     End Sub
 
     <Test>
+    Public Sub CancellingEditOfAnUnconfiguredUnitAfterAnOptionChangeRestoresItsDate()
+        SerialLog()
+        Connect("xpv7_empty.txt")
+        Access(4)
+        WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(),
+                   Sub(Edit)
+                       Edit.cbOption23.Checked = True
+                       Edit.bCanel.PerformClick()
+                   End Sub)
+        Assert.That(Calibration_Date, [Is].EqualTo("01/01/2009"))
+        Assert.That(Copyright, [Is].EqualTo("Copyright SampleCo 2009"))
+    End Sub
+
+    <Test>
     Public Sub UnconfigureSendsWStarThenWX()
         Dim Printed As String = UnitOutput(Sub()
                                                Connect(UnitCopy("xpv7_force2.txt"))
