@@ -587,12 +587,14 @@ Public Class DeviceInformation
         tbSerialNumber.Text = SerialNumber
         tbModelNumber.Text = ModelNumber
         ' The next serial is characters 6–9 of the written serial plus one, formatted to 4 digits.
-        ' For example, "0041" gives "0042" and "9999" gives "10000". Non-digit characters make
-        ' Convert.ToInt32 throw.
-        LastSerialNumber = (Convert.ToInt32(tbSerialNumber.Text.Substring(6, 4)) + 1).ToString("0000")
-        ' Saved to user settings so the value carries into the next session.
-        My.Settings.LastSerialNumber = LastSerialNumber
-        My.Settings.Save()
+        ' For example, "0041" gives "0042" and "9999" gives "10000". A serial without four digits
+        ' there leaves LastSerialNumber as it was.
+        If tbSerialNumber.Text.Length >= 10 AndAlso Utility.TestForNonDigits(tbSerialNumber.Text.Substring(6, 4)) Then
+            LastSerialNumber = (Convert.ToInt32(tbSerialNumber.Text.Substring(6, 4)) + 1).ToString("0000")
+            ' Saved to user settings so the value carries into the next session.
+            My.Settings.LastSerialNumber = LastSerialNumber
+            My.Settings.Save()
+        End If
         bOkay.Enabled = False
 
     End Sub
