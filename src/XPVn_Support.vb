@@ -447,8 +447,8 @@ Public Class XPVn_Support
         '}
 
         BadPacketCount = 0 : BadChecksumCount = 0
-        ' Every purge type zeroes these counters. Any XPVn or XPV6Command call therefore resets
-        ' the auto-stop counts.
+        ' Every purge type zeroes these counters. Any XPVn call but a D/A value sent while
+        ' streaming, and any XPV6Command call, therefore resets the auto-stop counts.
         TotalBadPacketCount = 0 : TotalBadChecksumCount = 0
         Select Case PurgeType
             Case 0 'Empty the USB data channel
@@ -2437,8 +2437,9 @@ Public Class XPVn_Support
 
         ' Read_Function selects how ServiceUSBReadDelay handles the reply. Purge(2) throws away
         ' anything unread, so ReadBlock then holds only the reply to this command. Purge also
-        ' zeroes all bad-packet and bad-checksum counters.
-        Read_Function = Function_Type : Purge(2)
+        ' zeroes all bad-packet and bad-checksum counters. A D/A value sent while streaming
+        ' purges nothing, so the stream's unread samples are kept.
+        Read_Function = Function_Type : If Function_Type <> 90 Or Not Run_Flag Then Purge(2)
 
         If USBDisconnection Then
             'Don't allow this function run if the USB disconnection is set true and the

@@ -83,13 +83,22 @@ Public Class UnitTests
 
     <Test>
     Public Sub TheDtoAValueReachesTheUnit()
-        Connect("xpv7_force2.txt")
+        Connect(UnitCopy("xpv7_force2.txt", "badchecksum=10"))
         Dim Printed As String = UnitOutput(Sub()
                                                ScrollTo(Form.hsDAChannel, 50)
                                                Pump(0.5)
                                            End Sub)
         Assert.That(Printed, Does.Contain("D/A value 2048"))
         Assert.That(Form.tbTxData.Text, Does.Contain("D2=2048<cr>"))
+        Form.buttonStartStop.PerformClick()
+        Pump(2)
+        Dim Counted As Integer = TotalBadChecksumCount
+        Printed = UnitOutput(Sub()
+                                 ScrollTo(Form.hsDAChannel, 25)
+                                 Pump(0.3)
+                             End Sub)
+        Assert.That(Printed, Does.Contain("D/A value 1024"))
+        Assert.That(TotalBadChecksumCount, [Is].AtLeast(Counted), "the stream's input was thrown away")
     End Sub
 
     <Test>
