@@ -1744,8 +1744,8 @@ Public Class XPVn_Support
                         If Not NewSystemInformation Then SystemInformationString = ReadBlock : NewSystemInformation = True
 
                         ' An information block that does not parse triggers a restart (255). So
-                        ' does one that leaves PCB_Options empty. Either way, state 20 is still
-                        ' requested straight after.
+                        ' does one that leaves PCB_Options empty, as a restart does. Only a block
+                        ' that leaves options goes on to state 20.
                         Select Case XPVnInformation(InfoStatus, DeviceBaudRate)
                             Case True
 
@@ -1753,9 +1753,7 @@ Public Class XPVn_Support
                                 XPVn(&HFF, DeviceBaudRate)
                         End Select
 
-                        If PCB_Options = "" Then XPVn(&HFF, DeviceBaudRate)
-
-                        XPVn(20, DeviceBaudRate)
+                        If PCB_Options = "" Then XPVn(&HFF, DeviceBaudRate) Else XPVn(20, DeviceBaudRate)
                     End If
                 End If
 
@@ -3292,9 +3290,9 @@ Public Class XPVn_Support
 
 
     Private Function GetXPV6SerialNumber(ByVal Strng As String) As String
-        ' Two bytes in hex, then the third in decimal padded to three digits. 12h, 34h, 7 gives
-        ' "1234007". A byte below 10h gives one hex digit, which shortens the result.
-        GetXPV6SerialNumber = Hex(Asc(Strng.Substring(2, 1))) & Hex(Asc(Strng.Substring(3, 1))) & Format(Val(Asc(Strng.Substring(4, 1))), "000")
+        ' Two bytes in hex padded to two digits, then the third in decimal padded to three digits.
+        ' 12h, 34h, 7 gives "1234007", and 05h, 34h, 7 gives "0534007".
+        GetXPV6SerialNumber = Hex(Asc(Strng.Substring(2, 1))).PadLeft(2, "0"c) & Hex(Asc(Strng.Substring(3, 1))).PadLeft(2, "0"c) & Format(Val(Asc(Strng.Substring(4, 1))), "000")
     End Function
 
 

@@ -35,6 +35,23 @@ Public Class UnitTests
     End Sub
 
     <Test>
+    Public Sub IdentifiesAnXPV6WhoseSerialBeginsBelow10h()
+        Connect(UnitCopy("xpv6.txt", "serial=0534007"), 90)
+        Assert.That(Form.Text, Does.Contain("S/N: 0534007]"))
+    End Sub
+
+    <Test>
+    Public Sub AnIdentityThatDoesNotParseRestartsWithoutReadingTheCalibration()
+        Dim Printed As String = UnitOutput(Sub()
+                                               PlugIn(UnitCopy("xpv7_force2.txt", "version=2.5.7"))
+                                               Pump(6)
+                                           End Sub)
+        Assert.That(Printed, Does.Contain("identity requested"))
+        Assert.That(Printed, Does.Not.Contain("calibration requested"))
+        Assert.That(WasConnected, [Is].False)
+    End Sub
+
+    <Test>
     Public Sub LiveUpdateReadsTheShortPacketsOfA1000HzUnit()
         Connect(UnitCopy("xpv7_force2.txt", "options=02469BDEHILMORSU", "rate=1000", "calibration=9,4,9,4,9,4,9,4,9,4,1200,1"))
         Assert.That(Device, [Is].EqualTo(Force_2_1000Hz))
