@@ -224,7 +224,8 @@ Public Class XPVn_Support
 
 
     Public Function IsAnyKnownDeviceConnected() As Boolean
-        IsAnyKnownDeviceConnected = Not IsDeviceAnXPV6() Or Not IsDeviceAnXPV7() Or Not IsDeviceAnXPV8()
+        ' XPVnFound also counts an XPV7 or XPV8 that is not configured yet or was tampered with.
+        IsAnyKnownDeviceConnected = IsDeviceAnXPV6() Or IsDeviceAnXPV7() Or IsDeviceAnXPV8() Or XPVnFound
     End Function
 
 
