@@ -2518,6 +2518,7 @@ Public Class XPVn_Support
                 Else
                     Read_Function = 52
                 End If
+                WaitFor_mS(50)
 
 
             Case 60
