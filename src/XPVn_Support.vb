@@ -1645,8 +1645,6 @@ Public Class XPVn_Support
             If BadPackets(i) <> 0 Then AnyBadData = True
         Next
 
-        If PacketData(11) <> "" Then AnyBadData = True
-
     End Function
 
 
