@@ -259,7 +259,7 @@ Public Class MainForm
             MyXPVn_Support.AutoStopOnBadPacket(False, 1, False)
             FlowStoppedStatus = 0
             ' While connected, the connection timer reads the stream on its own ticks, so it is
-            ' stopped for the run. StopStreaming turns it back on.
+            ' stopped for the run. StopStreaming, or a start that fails, turns it back on.
             USBConnectionTimer.Enabled = False
             FlowStatus = MyXPVn_Support.StartDataFlow
             ' Only this exact status string counts as started. Any other leaves the buttons and
@@ -281,6 +281,8 @@ Public Class MainForm
                 ' Run start in milliseconds from timeGetTime. StopStreaming subtracts it to get
                 ' TotalRun.
                 StartRun = timeGetTime()
+            Else
+                USBConnectionTimer.Enabled = True
             End If
         End If
     End Sub

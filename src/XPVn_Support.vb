@@ -949,7 +949,7 @@ Public Class XPVn_Support
                 ' An XPV6 gets 0 to 255. 50% gives CInt(127.5), which rounds to the even 128.
                 USB_write(Chr(&HCB) & Chr(CInt(Dadata * 255 / 100))) 'XPV6 in XPV7 mode
 
-                If DAoutput = -1 Then DAoutput = 2 'SYS_FAIL set before
+                If DAoutput = -1 Then DAoutput = 0 'Sent without change
 
             End If
 
@@ -958,7 +958,7 @@ Public Class XPVn_Support
                 ' D to A command + Dadata to be output between 0 and 4095.
                 XPVn(90, CInt(Dadata * 4095 / 100))
 
-                If DAoutput = -1 Then DAoutput = 2 'SYS_FAIL set before
+                If DAoutput = -1 Then DAoutput = 0 'Sent without change
             End If
 
             LastDtoAValue = Dadata
@@ -3153,7 +3153,8 @@ Public Class XPVn_Support
             If i <= &H7A Then
 
                 If i > &H40 Then i = i - &H7
-                If i > &H61 Then i = i - &H6
+                ' Lower-case letters are above 59h once 7 is taken off: 'a' (61h) is then 5Ah.
+                If i > &H59 Then i = i - &H6
                 Select Case i
                     Case Asc("2") : i = Asc("3")
                     Case Asc("3") : i = Asc("2")

@@ -47,7 +47,8 @@ Public Class frmLoggingWindow
                     'Display a bad packet
                     rtbErrors.Text = rtbErrors.Text & "Bad Packet at sample: " & PublicStorage.BadPackets(i).ToString("#####0") & ", at word #: " & PublicStorage.BadWordNumber(i).ToString("#####0")
                     ' Devices above 4 show the bad character and the raw packet, 2 to 4 get
-                    ' decoded values, and 1 or below show only the sample and word numbers.
+                    ' decoded values, and 1 or below show only the sample and word numbers and a
+                    ' line break.
                     If PublicStorage.Device > 4 Then
                         'XPV8+
                         rtbErrors.Text = rtbErrors.Text & ", Char: " & PublicStorage.BadCharArray(i) & vbCrLf & PublicStorage.PacketData(i) & vbCrLf
@@ -56,6 +57,7 @@ Public Class frmLoggingWindow
                         'XPV7 to XPV9 so decode the packets
                         rtbErrors.Text = rtbErrors.Text & vbCrLf & VTData.ShowTransmittedData(PublicStorage.PacketData(i)) & vbCrLf
                     End If
+                    If PublicStorage.Device <= 1 Then rtbErrors.Text = rtbErrors.Text & vbCrLf
                 End If
 
             Next
@@ -107,6 +109,7 @@ Public Class frmLoggingWindow
                         End If
                         rtbErrors.Text = rtbErrors.Text & vbCrLf
                     End If
+                    If PublicStorage.Device <= 1 Then rtbErrors.Text = rtbErrors.Text & vbCrLf
                 End If
 
             Next
