@@ -38,7 +38,7 @@ Public Class XPVn_Support
         'The control code has to be converted from samples per second to an equivalent XPV6 period byte.
 
         If Samples = 0 Then
-            USB_write(Chr(204) & Chr(0))
+            USB_write(Chr(XPADSamplingRate) & Chr(0))
         Else
             ' Samples per second become a millisecond period clamped to 2 to 255. 1000 gives 1 and
             ' is sent as 2, 200 gives 5, and 3 gives 333 and is sent as 255. XPV6SampleRate keeps
@@ -47,7 +47,7 @@ Public Class XPVn_Support
 
             If PeriodValue < 2 Then PeriodValue = 2
             If PeriodValue > 255 Then PeriodValue = 255
-            USB_write(Chr(204) & Chr(PeriodValue))
+            USB_write(Chr(XPADSamplingRate) & Chr(PeriodValue))
         End If
         XPV6SampleRate = Samples
     End Function
@@ -83,12 +83,12 @@ Public Class XPVn_Support
     ''' <param name="State"></param>
     ''' <remarks></remarks>
     Public Function SetBuzzerState(ByVal State As Boolean) As Boolean
-        SetBuzzerState = True : If GetResource(7) < 1 Then SetBuzzerState = False
+        SetBuzzerState = True : If GetResource(BUZZER) < 1 Then SetBuzzerState = False
 
         SetBuzzerState = SetBuzzerState And IsXPV6Function() 'This is only applicable for the XPV6
 
         If Not SetBuzzerState Then Exit Function
-        If State Then XPVn(196, 0) Else XPVn(197, 0)
+        If State Then XPVn(XPBuzzerOn, 0) Else XPVn(XPBuzzerOff, 0)
         XPV6LastBuzzerState = State
     End Function
 
@@ -99,7 +99,7 @@ Public Class XPVn_Support
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function SetBuzzerOnAutoOff() As Boolean
-        SetBuzzerOnAutoOff = True : If GetResource(7) < 1 Then SetBuzzerOnAutoOff = False
+        SetBuzzerOnAutoOff = True : If GetResource(BUZZER) < 1 Then SetBuzzerOnAutoOff = False
         '" η " Turn on buzzer with permanent on state (Command # 1100 0110)
 
         SetBuzzerOnAutoOff = SetBuzzerOnAutoOff And IsXPV6Function() 'This is only applicable for the XPV6
@@ -107,7 +107,7 @@ Public Class XPVn_Support
         If Not SetBuzzerOnAutoOff Then Exit Function
         ' The last state is recorded as off, so GetBuzzerState does not report this permanent-on
         ' mode.
-        XPVn(198, 0) : XPV6LastBuzzerState = False
+        XPVn(XPBuzzerOnAutoOff, 0) : XPV6LastBuzzerState = False
     End Function
 
 
@@ -123,20 +123,20 @@ Public Class XPVn_Support
     Public Function SetBuzzerDuration(ByVal Duration As Single) As Boolean
         If Duration < 0.1 Then Duration = 0.1
         If Duration > 25.5 Then Duration = 25.5
-        SetBuzzerDuration = True : If GetResource(7) < 1 Then SetBuzzerDuration = False
+        SetBuzzerDuration = True : If GetResource(BUZZER) < 1 Then SetBuzzerDuration = False
 
         SetBuzzerDuration = SetBuzzerDuration And IsXPV6Function() 'This is only applicable for the XPV6
 
         If Not SetBuzzerDuration Then Exit Function
         ' 0.1 to 25.5 s becomes a data byte of 1 to 255. Because of the clamps above, 0 and
         ' negative durations send 1.
-        XPVn(195, CInt(Duration * 10))
+        XPVn(XPBuzzerDuration, CInt(Duration * 10))
     End Function
     Public Sub InitialiseDefaultData()
         Dim Index As Integer
 
         ' Clears options 1 to 31, the full range used when option 16 is on.
-        For Index = 1 To 16 + 15
+        For Index = 1 To MaxOption
             OptionList(Index) = False
         Next
         OptionList(16) = False 'Stops bug fixes on XPV7 - internal flag
@@ -269,19 +269,19 @@ Public Class XPVn_Support
         DeviceToStartStop = False
 
         ' Codes 0, 1 and negative status codes start nothing.
-        If Dcode >= 2 Then 'Must be a recognised device code
+        If Dcode >= XPV6 Then 'Must be a recognised device code
             DeviceToStartStop = True
 
-            If Dcode >= 2 And Dcode <= 4 Then
+            If Dcode >= XPV6 And Dcode <= XPV6BMS Then
                 UpdateOptionList()
             End If
 
             ' Option 4 is set only for device codes 2 to 4 in SelectSystem. All four channel flags
             ' on (15) give 8 bytes per packet, matching XPV6BlockLength.
             If OptionList(4) Then
-                XPV6BlockLength = 8
-                StartCommand = Chr(205) & Chr(15) 'Channel enable flags all on
-                StopCommand = Chr(205) & Chr(0) 'Channel enable flags all off
+                XPV6BlockLength = FourChannels
+                StartCommand = Chr(XPADControlBits) & Chr(XPCHALL) 'Channel enable flags all on
+                StopCommand = Chr(XPADControlBits) & Chr(XPCHNONE) 'Channel enable flags all off
 
                 DeviceToStartStop = True
             ElseIf Not OptionList(7) Then
@@ -309,19 +309,19 @@ Public Class XPVn_Support
 
         If OnStartDataFlow Then
 
-            If Flag Then StopCommand = Chr(&HC8)
-            If Not Flag Then StopCommand = Chr(&HC9)
+            If Flag Then StopCommand = Chr(XPResetAndStartTimer)
+            If Not Flag Then StopCommand = Chr(XPStart)
 
         End If
 
-        StartCommand = Chr(&HC8)
+        StartCommand = Chr(XPResetAndStartTimer)
     End Function
     Public Function OnStopDataFlow(ByVal Flag As Boolean) As Boolean
         OnStopDataFlow = IsDeviceAnXPV6()
 
         If OnStopDataFlow Then
-            If Flag Then StopCommand = Chr(&HC0)
-            If Not Flag Then StopCommand = Chr(&HCA)
+            If Flag Then StopCommand = Chr(XPStop)
+            If Not Flag Then StopCommand = Chr(XPStopWithoutTimerReset)
         End If
 
     End Function
@@ -343,10 +343,10 @@ Public Class XPVn_Support
             ' the caller.
             If StartDataFlow = "USB open." Then
 
-                Purge(2)
-                If Device >= 2 And Device <= 4 Then
+                Purge(USBandPACKET)
+                If Device >= XPV6 And Device <= XPV6BMS Then
                     ' 1000 samples per second is a 1 ms period and is sent clamped to 2.
-                    SetADSamplingRate(1000)
+                    SetADSamplingRate(XPDefaultSampleRate)
                 End If
                 UsbWriteFlag = True
 
@@ -355,7 +355,7 @@ Public Class XPVn_Support
                 RxData = "" 'Erase any data still hanging around
 
                 USB_write(StartCommand) 'Start device transfer
-                USBReadFailCount = 3
+                USBReadFailCount = NoDataCount
 
                 ' The read timer is enabled only after the start command has been sent.
                 MainForm.USB_Read_Period.Enabled = True : NoDataThisTime = False : Run_Flag = True
@@ -389,10 +389,10 @@ Public Class XPVn_Support
     Public Sub RecoverFromDataLoss()
         ' Emptying the USB channel before the stop and the input buffer after it drops any half
         ' packet on either side of the restart. Both purges also zero the bad-packet counts.
-        Purge(0)
+        Purge(USB)
         UsbWriteFlag = True
         USB_write(StopCommand)
-        Purge(1) 'clear buffer of leftover half samples etc.
+        Purge(PACKET) 'clear buffer of leftover half samples etc.
         UsbWriteFlag = True 'Switch LEDs to "R" Status
         RxData = "" 'Erase any data still hanging around
         USB_write(StartCommand) 'IA start command
@@ -452,37 +452,37 @@ Public Class XPVn_Support
         ' streaming, and any XPV6Command call, therefore resets the auto-stop counts.
         TotalBadPacketCount = 0 : TotalBadChecksumCount = 0
         Select Case PurgeType
-            Case 0 'Empty the USB data channel
+            Case USB 'Empty the USB data channel
                 USB_Purge()
 
-            Case 1 'Empty the serial input buffer
+            Case PACKET 'Empty the serial input buffer
                 ReadBlock = ""
 
-            Case 2 'empty both channels
+            Case USBandPACKET 'empty both channels
                 USB_Purge()
                 ReadBlock = ""
 
-            Case 3 'Words that have no-falling-edges and therefore are corrupt
+            Case DATACHANNELS 'Words that have no-falling-edges and therefore are corrupt
                 Dim PurgeIndex As Integer
 
-                For PurgeIndex = 1 To 32000
+                For PurgeIndex = 1 To DataArraySize
                     ClearCurrentSample(PurgeIndex)
                 Next
 
-            Case 4 'Everything
+            Case ALL 'Everything
                 USB_Purge()
                 ReadBlock = ""
 
                 Dim PurgeIndex As Integer
 
-                For PurgeIndex = 1 To 32000
+                For PurgeIndex = 1 To DataArraySize
                     ClearCurrentSample(PurgeIndex)
                 Next
 
-            Case 5 'Purge bad packet replacement variables
+            Case LOGGING 'Purge bad packet replacement variables
                 ' Slots 1 to 11 are cleared: the ten-slot ring plus slot 11, which holds the
                 ' current packet tail.
-                For i = 1 To 11
+                For i = 1 To LogArray
 
                     'Clear Buffer Overshoots
                     BadSample(i) = 0 : BadPackets(i) = 0
@@ -506,7 +506,7 @@ Public Class XPVn_Support
 
         GetBaudRate = ""
         ' Before identification (Device -5) no rate is shown.
-        If Device = -5 Then
+        If Device = NotFound Then
             GetBaudRate = USBBitRateString(0)
         Else
             GetBaudRate = USBBitRateString(DeviceBaudRate)
@@ -526,17 +526,17 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Function GetBrakeStatus() As Integer
 
-        GetBrakeStatus = -3 : If GetResource(2) = 0 Then Exit Function
-        GetBrakeStatus = -2 'Default status when no data yet
+        GetBrakeStatus = NODEVICE : If GetResource(DTOACHANNELNUMBER) = 0 Then Exit Function
+        GetBrakeStatus = DATAERROR 'Default status when no data yet
 
         ' HeartCodeData is only ever 0 or a word with top nibble 5, so this test means a valid
         ' code word has been received.
-        If (HeartCodeData And &H5000) = &H5000 Then 'AND BRAKE - CLOSED/grounded = pressed
+        If (HeartCodeData And HEARTCODEID) = HEARTCODEID Then 'AND BRAKE - CLOSED/grounded = pressed
             GetBrakeStatus = 1
             If IsDeviceAnXPV6() Then Exit Function
             ' With bit 11 clear the brake reads as pressed. An XPV6 reports pressed without
             ' testing that bit.
-            If (HeartCodeData And &H5800) = &H5000 Then 'AND BRAKE 1
+            If (HeartCodeData And BrakeFault) = HEARTCODEID Then 'AND BRAKE 1
                 'HeartCodeData and &H5800 = Switch mask
                 GetBrakeStatus = 1
             Else
@@ -564,7 +564,7 @@ Public Class XPVn_Support
         GetHeartRate = HeartReading
         ' The heart rate is the high byte of channel 6. For example 4B12h gives 75. \ binds
         ' tighter than And, so the shift happens before the mask.
-        If HeartReading >= 0 Then GetHeartRate = CInt(Channel6(CurIndex) \ 256 And 255)
+        If HeartReading >= 0 Then GetHeartRate = CInt(Channel6(CurIndex) \ 256 And BYTEMASK)
     End Function
 
 
@@ -579,17 +579,17 @@ Public Class XPVn_Support
     Public Function GetHeartRateStatus() As Integer
         'Return the heart rate status of the connected device
 
-        GetHeartRateStatus = -3 : If GetResource(3) = 0 Then Exit Function
-        GetHeartRateStatus = -2 'Default status when no data yet
+        GetHeartRateStatus = NODEVICE : If GetResource(HEARTRATE) = 0 Then Exit Function
+        GetHeartRateStatus = DATAERROR 'Default status when no data yet
 
-        If (HeartCodeData And &H5000) = &H5000 Then 'AND HEART RATE
-            GetHeartRateStatus = -1 'NOT PRESENT
-            If HeartCodeData And &H100 Then 'HEART RATE available
-                GetHeartRateStatus = 0 'Units of Heart Rate
-                If HeartCodeData And &H200 Then 'heart value available
+        If (HeartCodeData And HEARTCODEID) = HEARTCODEID Then 'AND HEART RATE
+            GetHeartRateStatus = NOSIGNAL 'NOT PRESENT
+            If HeartCodeData And HEARTRATESIGNALMASK Then 'HEART RATE available
+                GetHeartRateStatus = UNCODED 'Units of Heart Rate
+                If HeartCodeData And HEARTRATECODEMASK Then 'heart value available
                     ' Bit 8 means a heart signal is present and bit 9 means a value is ready. The
                     ' value is the low five bits, so 531Ah gives 26.
-                    GetHeartRateStatus = CInt(HeartCodeData And &H1F) 'Units of Heart Rate
+                    GetHeartRateStatus = HeartCodeData And TXCODEMASK 'Units of Heart Rate
                 End If
             End If
         End If
@@ -610,16 +610,16 @@ Public Class XPVn_Support
     Public Function GetTachoStatus() As Integer
         'Return the TACHO status of the connected device
 
-        GetTachoStatus = -3 : If GetResource(5) = 0 Then Exit Function 'Value of Resource for Tacho
-        GetTachoStatus = -2 'Default status when no data yet
+        GetTachoStatus = NODEVICE : If GetResource(TACHOMETER) = 0 Then Exit Function 'Value of Resource for Tacho
+        GetTachoStatus = DATAERROR 'Default status when no data yet
 
-        If (HeartCodeData And &H5000) = &H5000 Then 'CODE SPACE Check for NEW tacho
+        If (HeartCodeData And HEARTCODEID) = HEARTCODEID Then 'CODE SPACE Check for NEW tacho
             ' Bit 10 clear gives 1 (too fast to show) and bit 10 set gives 0.
-            If (HeartCodeData And &H5400) = &H5000 Then 'AND TACHO MASK
+            If (HeartCodeData And TachoFault) = HEARTCODEID Then 'AND TACHO MASK
                 '\\HeartCodeData bits:15 14 13 12 Match
-                GetTachoStatus = 1 'Revs too high to display
+                GetTachoStatus = DEVICEOK 'Revs too high to display
             Else
-                GetTachoStatus = 0
+                GetTachoStatus = DEVICEFAULT
             End If
         End If
 
@@ -693,20 +693,20 @@ Public Class XPVn_Support
 
         ' The table loads once and is cached in RESOURCETABLELOADED. ResetDeviceFlags clears it,
         ' so a change to Device or OptionList has no effect until then.
-        GetResource = -2 : If Not RESOURCETABLELOADED Then If Not LoadResourceTable() Then Exit Function
-        GetResource = -1
+        GetResource = UNKNOWNDEVICE : If Not RESOURCETABLELOADED Then If Not LoadResourceTable() Then Exit Function
+        GetResource = UNKNOWNRESOURCE
         Select Case Resource
-            Case 0 : Return FORCECHANNELS
-            Case 1 : Return DISPLACEMENTCHANNELS
-            Case 2 : Return DTOACHANNELS
-            Case 3 : Return HEARTRATEAVAILABLE
-            Case 4 : Return SWITCHINPUTSAVAILABLE
-            Case 5 : Return TACHOMETERAVAILABLE
-            Case 6 : Return TIMERAVAILABLE
-            Case 7 : Return BUZZERAVAILABLE
-            Case 8 : Return ACCELEROMETERCHANNELS
+            Case FORCECHANNELNUMBER : Return FORCECHANNELS
+            Case DISPLACEMENTCHANNELNUMBER : Return DISPLACEMENTCHANNELS
+            Case DTOACHANNELNUMBER : Return DTOACHANNELS
+            Case HEARTRATE : Return HEARTRATEAVAILABLE
+            Case SWITCHINPUTS : Return SWITCHINPUTSAVAILABLE
+            Case TACHOMETER : Return TACHOMETERAVAILABLE
+            Case TIMER : Return TIMERAVAILABLE
+            Case BUZZER : Return BUZZERAVAILABLE
+            Case ACCELEROMETERCHANNELNUMBER : Return ACCELEROMETERCHANNELS
         End Select
-        GetResource = -1
+        GetResource = UNKNOWNRESOURCE
     End Function
 
 
@@ -739,7 +739,7 @@ Public Class XPVn_Support
 
         '-2 indicates not allocated until manufacture
         Select Case Device
-            Case -2 : GetSerialNumber = "Not Allocated"
+            Case NotInitialised : GetSerialNumber = "Not Allocated"
         End Select
 
     End Function
@@ -754,11 +754,11 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Function MakeValueFromSerialNumber(ByVal Serial As String, ByVal Dcode As Integer) As Integer
 
-        MakeValueFromSerialNumber = -1 : If Dcode < 2 Then Exit Function
+        MakeValueFromSerialNumber = -1 : If Dcode < XPV6 Then Exit Function
 
         If Not TestForNonDigits(Serial) Then Exit Function 'Returns false if string is empty
 
-        If Dcode >= 2 And Dcode <= 4 Then
+        If Dcode >= XPV6 And Dcode <= XPV6BMS Then
             'Length should be 7 characters
             If Serial.Length <> 7 Then Exit Function
             ' Seven digits split 2/2/3 and are summed. So "1203045" gives 12+3+45 = 60.
@@ -767,7 +767,7 @@ Public Class XPVn_Support
             MakeValueFromSerialNumber = MakeValueFromSerialNumber + CInt(Serial.Substring(4, 3))
         End If
 
-        If Dcode > 4 Then
+        If Dcode > XPV6BMS Then
             'Length should be 10 characters made up of yyyymmnnnn
             If Serial.Length <> 10 Then Exit Function
             MakeValueFromSerialNumber = CInt(Serial.Substring(0, 4))
@@ -821,17 +821,17 @@ Public Class XPVn_Support
         LoadResourceTable = False
         ' Codes below 2 mark the table as not loaded, so every GetResource call tries to load it
         ' again.
-        If Device < 2 Then RESOURCETABLELOADED = LoadResourceTable : Exit Function
+        If Device < XPV6 Then RESOURCETABLELOADED = LoadResourceTable : Exit Function
         ' XPV6 codes other than 2 to 4 leave the force and displacement counts as they were.
         If OptionList(4) Then
             Select Case Device
-                Case 2 'XPV6 Bike
+                Case XPV6 'XPV6 Bike
                     FORCECHANNELS = 4 : DISPLACEMENTCHANNELS = 0
 
-                Case 4 'XPV6 BMS
+                Case XPV6BMS 'XPV6 BMS
                     FORCECHANNELS = 1 : DISPLACEMENTCHANNELS = 1
 
-                Case 3 'XPV6 KMS
+                Case XPV6KMS 'XPV6 KMS
                     FORCECHANNELS = 0 : DISPLACEMENTCHANNELS = 1
 
             End Select
@@ -903,7 +903,7 @@ Public Class XPVn_Support
         SetSamplePeriod = IsXPV6Function()
 
         If Not SetSamplePeriod Then Exit Function
-        XPVn(&HCC, Period)
+        XPVn(XPADSamplingRate, Period)
 
     End Function
 
@@ -915,10 +915,10 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Function RequestSwAndTime() As Boolean
 
-        RequestSwAndTime = True : If GetResource(4) < 1 Then RequestSwAndTime = False
+        RequestSwAndTime = True : If GetResource(SWITCHINPUTS) < 1 Then RequestSwAndTime = False
 
         If Not RequestSwAndTime Then Exit Function
-        XPVn(&HC1, 0)
+        XPVn(XPGetSwitchStateAndTime, 0)
 
     End Function
 
@@ -934,31 +934,31 @@ Public Class XPVn_Support
     ''' 2 = Unknown Error</returns>
     ''' <remarks></remarks>
     Public Function DAoutput(ByVal Dadata As Single) As Integer
-        DAoutput = -1 : If GetResource(2) < 1 Then Exit Function
+        DAoutput = DAError : If GetResource(DTOACHANNELNUMBER) < 1 Then Exit Function
 
-        If Dadata < 0 Then Dadata = 0 : DAoutput = 1
-        If Dadata > 100 Then Dadata = 100 : DAoutput = 1
+        If Dadata < 0 Then Dadata = 0 : DAoutput = DAClipped
+        If Dadata > 100 Then Dadata = 100 : DAoutput = DAClipped
         ' The comparison is made after clamping, so 120 after an earlier 100 sends nothing and
         ' returns 0.
         If LastDtoAValue = Dadata Then
-            DAoutput = 0
+            DAoutput = DANoChange
         Else
             If IsXPV6Function() Then 'Set DA to a values
                 UsbWriteFlag = True
 
                 ' An XPV6 gets 0 to 255. 50% gives CInt(127.5), which rounds to the even 128.
-                USB_write(Chr(&HCB) & Chr(CInt(Dadata * 255 / 100))) 'XPV6 in XPV7 mode
+                USB_write(Chr(XPdaout) & Chr(CInt(Dadata * 255 / 100))) 'XPV6 in XPV7 mode
 
-                If DAoutput = -1 Then DAoutput = 0 'Sent without change
+                If DAoutput = DAError Then DAoutput = DANoChange 'Sent without change
 
             End If
 
             ' XPV7 and XPV8 get 0 to 4095. 50% gives CInt(2047.5), which rounds to 2048.
             If IsXPV78Function() Then
                 ' D to A command + Dadata to be output between 0 and 4095.
-                XPVn(90, CInt(Dadata * 4095 / 100))
+                XPVn(UpdateDA, CInt(Dadata * 4095 / 100))
 
-                If DAoutput = -1 Then DAoutput = 0 'Sent without change
+                If DAoutput = DAError Then DAoutput = DANoChange 'Sent without change
             End If
 
             LastDtoAValue = Dadata
@@ -982,12 +982,12 @@ Public Class XPVn_Support
         GetUSBConnectionStatus = 0
 
         If Mid(Is_USB_Device_Connected(), 1, 3) <> "!!!" Then
-            GetUSBConnectionStatus = -4 'USBNoDevice! or should be closed and open again
+            GetUSBConnectionStatus = Connected 'USBNoDevice! or should be closed and open again
         Else
-            GetUSBConnectionStatus = -5 'NOT connected or open!
+            GetUSBConnectionStatus = NotFound 'NOT connected or open!
         End If
         ' A disconnection recorded in Device overrides what the port reports.
-        If Device = -3 Then GetUSBConnectionStatus = -3 'Disconnected
+        If Device = Disconnection Then GetUSBConnectionStatus = Disconnection 'Disconnected
     End Function
     Public Sub ResetDeviceFlags()
         'Reset New System Information
@@ -1010,7 +1010,7 @@ Public Class XPVn_Support
         ExecutingInitialisation = False : USBDisconnection = False
         Run_Flag = False : LoggingFlag = False : ExpectingData = False
         SysFail = False : RESOURCETABLELOADED = False
-        Device = -5 : WasConnected = False : ReadUpdatedSerialNumber = False
+        Device = NotFound : WasConnected = False : ReadUpdatedSerialNumber = False
 
         'Reset features of the init panel.
         MainForm.ResetDisplayFeatures()
@@ -1025,11 +1025,11 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Function ResetTimer() As Boolean
         '"ξ" command reset timer  (Command # 1100 0111)
-        ResetTimer = True : If GetResource(6) < 1 Then ResetTimer = False
+        ResetTimer = True : If GetResource(TIMER) < 1 Then ResetTimer = False
 
         If Not ResetTimer Then Exit Function
 
-        XPVn(&HC7, 0)
+        XPVn(XPResetTimer, 0)
 
     End Function
 
@@ -1041,11 +1041,11 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Function StartTimer() As Boolean
 
-        StartTimer = True : If GetResource(6) < 1 Then StartTimer = False
+        StartTimer = True : If GetResource(TIMER) < 1 Then StartTimer = False
 
         If Not StartTimer Then Exit Function
 
-        XPVn(&HC9, 0)
+        XPVn(XPStart, 0)
     End Function
 
 
@@ -1056,11 +1056,11 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Function StopTimer() As Boolean
 
-        StopTimer = True : If GetResource(6) < 1 Then StopTimer = False
+        StopTimer = True : If GetResource(TIMER) < 1 Then StopTimer = False
 
         If Not StopTimer Then Exit Function
 
-        XPVn(&HC0, 0)
+        XPVn(XPStop, 0)
     End Function
 
 
@@ -1075,20 +1075,20 @@ Public Class XPVn_Support
         ' Only 1000000, 500000 and 115000 are recognised. Any other rate leaves DeviceBaudRate
         ' unchanged, but a restart is still sent.
         Select Case TryBaudRate
-            Case 1000000
-                DeviceBaudRate = 1000000
+            Case B1Mbps
+                DeviceBaudRate = B1Mbps
                 ReadSystemInformation = XPVnReadSystemInfo
-            Case 500000
-                DeviceBaudRate = 500000
+            Case B500kbps
+                DeviceBaudRate = B500kbps
                 ReadSystemInformation = XPVnReadSystemInfo
-            Case 115000
-                DeviceBaudRate = 115000
+            Case B115kbps
+                DeviceBaudRate = B115kbps
                 ' At 115000 (XPV6) the information request is the single byte CFh. Faster rates
                 ' use the XPVn text request.
-                ReadSystemInformation = Chr(&HCF)
+                ReadSystemInformation = Chr(XPReqsysinfo)
         End Select
 
-        XPVn(255, DeviceBaudRate)
+        XPVn(ForceHardwareReset, DeviceBaudRate)
     End Sub
 
 
@@ -1117,10 +1117,10 @@ Public Class XPVn_Support
 
         Dim Q As Integer
 
-        If Dcode > 4 Then
+        If Dcode > XPV6BMS Then
             'XPV7 } XPV8
             'Long = false) Short (True
-            If Not PacketSize Then XPVnBlockLength = 59 Else XPVnBlockLength = 39
+            If Not PacketSize Then XPVnBlockLength = XPVnLongBlockLength Else XPVnBlockLength = XPVnShortBlockLength
             ' Packets arrive as text separated by "#". StringAfterChar skips a "#" at index 0, so
             ' text before the first later "#" is dropped as a possibly partial packet. The loop
             ' ends once nothing follows a "#", which leaves the rest in ReadBlock for the next
@@ -1132,10 +1132,10 @@ Public Class XPVn_Support
                 If StringAfterChar(ReadBlock, "#").Length < XPVnBlockLength Then
                     If StringAfterChar(ReadBlock, "#") = "---!!!" Then
                         'System IA fail
-                        FlowStoppedStatus = 5 : Exit Sub
+                        FlowStoppedStatus = FlowStop : Exit Sub
                     Else
                         'Not enough data in the buffer to satisfy the full command block
-                        FlowStoppedStatus = 4 : Exit Sub
+                        FlowStoppedStatus = InsufficientData : Exit Sub
                     End If
                 'Else read is ok (read is more than the data block) so process the packet
                 Else
@@ -1149,7 +1149,7 @@ Public Class XPVn_Support
                     ' call, not a summary of the whole call.
                     FlowStoppedStatus = Q
                     Select Case Q
-                        Case 0
+                        Case GoodData
                             BadChecksumCount = 0
                             ' Only a sample that passed its checksum is copied aside.
                             ' RestoreGoodSample can then put it back over a later sample whose
@@ -1163,7 +1163,7 @@ Public Class XPVn_Support
                                 PointerIncrement(AutoStop)
                             End If
 
-                        Case 1
+                        Case BadChecksum
                             'Shows a good packet but with bad checksum
                             BadChecksumCount = BadChecksumCount + 1
                             TotalBadChecksumCount = TotalBadChecksumCount + 1
@@ -1189,10 +1189,10 @@ Public Class XPVn_Support
                                     PointerIncrement(AutoStop)
                                 End If
                             End If
-                        Case 2
+                        Case NoPacketStart
                             'Get out as there is not enough data in the buffer to complete a packet.
                             Exit Sub
-                        Case 3 'Packet has erroneous content
+                        Case BadPacket 'Packet has erroneous content
 
                             BadPacketCount = BadPacketCount + 1
                             TotalBadPacketCount = TotalBadPacketCount + 1
@@ -1221,19 +1221,19 @@ Public Class XPVn_Support
 
         End If
 
-        If Dcode >= 2 And Dcode < 5 Then
+        If Dcode >= XPV6 And Dcode <= XPV6BMS Then
             ' XPV6 packets are binary and separated by byte 0xDD. The loop keeps going while at
             ' least XPV6BlockLength bytes follow a delimiter.
-            Do Until StringAfterChar(ReadBlock, Chr(&HDD)).Length < XPV6BlockLength
-                ReadBlock = StringAfterChar(ReadBlock, Chr(&HDD))
-                PacketData(11) = StringAfterChar(ReadBlock, Chr(&HDD))
+            Do Until StringAfterChar(ReadBlock, Chr(XPADCDataHeader)).Length < XPV6BlockLength
+                ReadBlock = StringAfterChar(ReadBlock, Chr(XPADCDataHeader))
+                PacketData(11) = StringAfterChar(ReadBlock, Chr(XPADCDataHeader))
 
                 ' If no further 0xDD has arrived after this packet, StringToChar returns an empty
                 ' string. The packet then fails the exact-length test and is counted as bad (3).
                 Q = ProcessXPV6PlusPacket(XPV6BlockLength)
                 FlowStoppedStatus = Q
                 Select Case Q
-                    Case 0
+                    Case GoodData
                         BadChecksumCount = 0
                         SaveGoodSample(CurIndex) : ReadUpdate = ReadUpdate + 1
 
@@ -1243,11 +1243,11 @@ Public Class XPVn_Support
                             PointerIncrement(AutoStop)
                         End If
 
-                    Case 2
+                    Case NoPacketStart
                         'Get out as there is not enough data in the buffer to complete a packet.
 
                         Exit Sub
-                    Case 3
+                    Case BadPacket
                         'Packet has erroneous content
                         BadPacketCount = BadPacketCount + 1
                         TotalBadPacketCount = TotalBadPacketCount + 1
@@ -1390,7 +1390,7 @@ Public Class XPVn_Support
 
         'Hex data sample in transfer format (as from device)
         'EG. "h+5907H+590EH+590CH+5915H+5914H+5910H+5934H+5913H+5932H+5910H#"
-        Checksum = 0 : BadWord = 0 : ProcessLongPacket = 3
+        Checksum = 0 : BadWord = 0 : ProcessLongPacket = BadPacket
 
         ' Drops everything up to the first "H" not at index 0. Each channel field is then the four
         ' characters before the next ",".
@@ -1402,7 +1402,7 @@ Public Class XPVn_Support
             Channel1(CurIndex) = Convert.ToUInt32(StringToChar(ReadBlock, ","), 16)
             ' The checksum is a 16-bit wrapping sum of channels 1 to 6 only. And binds looser than
             ' +, so the sum is masked after the add: FFFFh + 0002h gives 0001h.
-            Checksum = CUShort(Checksum + Channel1(CurIndex) And 65535) 'Accumulate the checksum
+            Checksum = CUShort(Checksum + Channel1(CurIndex) And WORDMASK) 'Accumulate the checksum
             ' With Number = 2, StringAfterChars stops at the first "H" not at index 0. This moves
             ' ReadBlock on to the next field.
             ReadBlock = StringAfterChars(ReadBlock, "H", 2)
@@ -1412,7 +1412,7 @@ Public Class XPVn_Support
 
                 If TestForNonHexChar(ReadBlock.Substring(0, 4)) Then Exit Function
                 Channel2(CurIndex) = Convert.ToUInt32(StringToChar(ReadBlock, ","), 16)
-                Checksum = CUShort(Checksum + Channel2(CurIndex) And 65535) 'Accumulate the checksum
+                Checksum = CUShort(Checksum + Channel2(CurIndex) And WORDMASK) 'Accumulate the checksum
                 ReadBlock = StringAfterChars(ReadBlock, "H", 2)
 
                 'Data for the third channel is extracted here
@@ -1420,7 +1420,7 @@ Public Class XPVn_Support
 
                     If TestForNonHexChar(ReadBlock.Substring(0, 4)) Then Exit Function
                     Channel3(CurIndex) = Convert.ToUInt32(StringToChar(ReadBlock, ","), 16)
-                    Checksum = CUShort(Checksum + Channel3(CurIndex) And 65535) 'Accumulate the checksum
+                    Checksum = CUShort(Checksum + Channel3(CurIndex) And WORDMASK) 'Accumulate the checksum
                     ReadBlock = StringAfterChars(ReadBlock, "H", 2)
 
                     'Data for Fourth Channel is extracted here.
@@ -1428,7 +1428,7 @@ Public Class XPVn_Support
 
                         If TestForNonHexChar(ReadBlock.Substring(0, 4)) Then Exit Function
                         Channel4(CurIndex) = Convert.ToUInt32(StringToChar(ReadBlock, ","), 16)
-                        Checksum = CUShort(Checksum + Channel4(CurIndex) And 65535) 'Accumulate the checksum
+                        Checksum = CUShort(Checksum + Channel4(CurIndex) And WORDMASK) 'Accumulate the checksum
 
                         ReadBlock = StringAfterChars(ReadBlock, "H", 2)
                         'Data for Fifth Channel is extracted here.
@@ -1436,7 +1436,7 @@ Public Class XPVn_Support
 
                             If TestForNonHexChar(ReadBlock.Substring(0, 4)) Then Exit Function
                             Channel5(CurIndex) = Convert.ToUInt32(StringToChar(ReadBlock, ","), 16)
-                            Checksum = CUShort(Checksum + Channel5(CurIndex) And 65535) 'Accumulate the checksum
+                            Checksum = CUShort(Checksum + Channel5(CurIndex) And WORDMASK) 'Accumulate the checksum
 
                             ReadBlock = StringAfterChars(ReadBlock, "H", 2)
 
@@ -1446,7 +1446,7 @@ Public Class XPVn_Support
 
                                 If TestForNonHexChar(ReadBlock.Substring(0, 4)) Then Exit Function
                                 Channel6(CurIndex) = Convert.ToUInt32(StringToChar(ReadBlock, ","), 16)
-                                Checksum = CUShort(Checksum + Channel6(CurIndex) And 65535) 'Accumulate the checksum
+                                Checksum = CUShort(Checksum + Channel6(CurIndex) And WORDMASK) 'Accumulate the checksum
 
                                 ReadBlock = StringAfterChars(ReadBlock, "H", 2)
                                 'Checksum data for the transmission is extracted here.
@@ -1467,7 +1467,7 @@ Public Class XPVn_Support
 
                                         'The mask applied to make sure the heart code is valid.
 
-                                        If (HeartCodeTemp And &HF000) = &H5000 Then
+                                        If (HeartCodeTemp And HEARTCODEMASK) = HEARTCODEID Then
                                             ' Only a word whose top nibble is 5 is kept. Any other
                                             ' value clears HeartCodeData to 0, and the brake,
                                             ' heart and tacho getters then report "no data yet".
@@ -1481,12 +1481,12 @@ Public Class XPVn_Support
 
                                         'If all the checks have gone in sequence then the checksum FROM the XPVn is checked against the
                                         'actual checksum.
-                                        ProcessLongPacket = 1 'Shows a good packet but with bad checksum
+                                        ProcessLongPacket = BadChecksum 'Shows a good packet but with bad checksum
 
                                         ' Result 1 means every field parsed but the sums differ.
                                         ' Tachosample, the low byte of channel 6, is written only
                                         ' when the checksum matches.
-                                        If Checksum = Rxchks Then Tachosample(CurIndex) = Convert.ToUInt32(Channel6(CurIndex) And 255) : ProcessLongPacket = 0
+                                        If Checksum = Rxchks Then Tachosample(CurIndex) = Convert.ToUInt32(Channel6(CurIndex) And BYTEMASK) : ProcessLongPacket = GoodData
                                     End If
                                 End If
                             End If
@@ -1511,59 +1511,59 @@ Public Class XPVn_Support
         ' after checking there are at least 39 characters, so Substring up to offset 36 stays in
         ' range.
         Checksum = 0 : BadWord = 0
-        ProcessShortPacket = 3
+        ProcessShortPacket = BadPacket
 
         'Data for the first channel is extracted here
         If TestForNonHexChar(ReadBlock.Substring(0, 4)) Then Exit Function
         ' Only uppercase 0 to 9 and A to F pass TestForNonHexChar, so lowercase hex in a packet is
         ' reported as corrupt (3).
         Channel1(CurIndex) = Convert.ToUInt32(ReadBlock.Substring(0, 4), 16)
-        Checksum = CUShort(Checksum + Channel1(CurIndex) And 65535) 'Accumulate the checksum
+        Checksum = CUShort(Checksum + Channel1(CurIndex) And WORDMASK) 'Accumulate the checksum
 
         'Data for the second channel is extracted here
         If TestForNonHexChar(ReadBlock.Substring(4, 4)) Then Exit Function
         Channel2(CurIndex) = Convert.ToUInt32(ReadBlock.Substring(4, 4), 16)
-        Checksum = CUShort(Checksum + Channel2(CurIndex) And 65535) 'Accumulate the checksum
+        Checksum = CUShort(Checksum + Channel2(CurIndex) And WORDMASK) 'Accumulate the checksum
 
         'Data for the third channel is extracted here
         If TestForNonHexChar(ReadBlock.Substring(8, 4)) Then Exit Function
         Channel3(CurIndex) = Convert.ToUInt32(ReadBlock.Substring(8, 4), 16)
-        Checksum = CUShort(Checksum + Channel3(CurIndex) And 65535) 'Accumulate the checksum
+        Checksum = CUShort(Checksum + Channel3(CurIndex) And WORDMASK) 'Accumulate the checksum
 
         'Data for Fourth Channel is extracted here.
         If TestForNonHexChar(ReadBlock.Substring(12, 4)) Then Exit Function
         Channel4(CurIndex) = Convert.ToUInt32(ReadBlock.Substring(12, 4), 16)
-        Checksum = CUShort(Checksum + Channel4(CurIndex) And 65535) 'Accumulate the checksum
+        Checksum = CUShort(Checksum + Channel4(CurIndex) And WORDMASK) 'Accumulate the checksum
 
 
         'Data for Fifth Channel is extracted here.
         If TestForNonHexChar(ReadBlock.Substring(16, 4)) Then Exit Function
         Channel5(CurIndex) = Convert.ToUInt32(ReadBlock.Substring(16, 4), 16)
-        Checksum = CUShort(Checksum + Channel5(CurIndex) And 65535) 'Accumulate the checksum
+        Checksum = CUShort(Checksum + Channel5(CurIndex) And WORDMASK) 'Accumulate the checksum
 
         'Data for Sixth Channel is extracted here.
         If TestForNonHexChar(ReadBlock.Substring(20, 4)) Then Exit Function
         Channel6(CurIndex) = Convert.ToUInt32(ReadBlock.Substring(20, 4), 16)
-        Checksum = CUShort(Checksum + Channel6(CurIndex) And 65535) 'Accumulate the checksum
+        Checksum = CUShort(Checksum + Channel6(CurIndex) And WORDMASK) 'Accumulate the checksum
 
         'Tacho data is extracted here. Channel 7 is used to load this data.
         If TestForNonHexChar(ReadBlock.Substring(24, 4)) Then Exit Function
         HeartCodeTemp = Convert.ToUInt16(ReadBlock.Substring(24, 4), 16)
         ' Unlike the long packet, the short packet's checksum also covers the heart-code word
         ' (channel 7) and the status word (channel 8).
-        Channel7(CurIndex) = HeartCodeTemp : Checksum = CUShort(Checksum + HeartCodeTemp And 65535) 'Accumulate the checksum
+        Channel7(CurIndex) = HeartCodeTemp : Checksum = CUShort(Checksum + HeartCodeTemp And WORDMASK) 'Accumulate the checksum
 
         'Data for Channel 8 is extracted here.
         If TestForNonHexChar(ReadBlock.Substring(28, 4)) Then Exit Function
         XPVStatus = Convert.ToUInt32(ReadBlock.Substring(28, 4), 16)
-        Channel8(CurIndex) = XPVStatus : Checksum = CUShort(Checksum + XPVStatus And 65535)
+        Channel8(CurIndex) = XPVStatus : Checksum = CUShort(Checksum + XPVStatus And WORDMASK)
 
         'Checksum word for this sample
         If TestForNonHexChar(ReadBlock.Substring(32, 4)) Then Exit Function
         Rxchks = Convert.ToUInt32(ReadBlock.Substring(32, 4), 16)
 
         'The mask applied to make sure the heart code is valid.
-        If (HeartCodeTemp And &HF000) = &H5000 Then
+        If (HeartCodeTemp And HEARTCODEMASK) = HEARTCODEID Then
             ' The heart code is range-checked only after all nine fields parse. A packet that
             ' fails earlier leaves HeartCodeData unchanged from the previous packet.
             HeartCodeData = HeartCodeTemp
@@ -1572,12 +1572,12 @@ Public Class XPVn_Support
             HeartCodeData = 0
         End If
 
-        ProcessShortPacket = 1 'Shows a good packet but with bad checksum
+        ProcessShortPacket = BadChecksum 'Shows a good packet but with bad checksum
         If Checksum = Rxchks Then
             'If all the checks have gone in sequence then the checksum FROM the XPVn is checked against the
             'actual checksum.
-            Tachosample(CurIndex) = Convert.ToUInt32(Channel6(CurIndex) And 255)
-            ProcessShortPacket = 0
+            Tachosample(CurIndex) = Convert.ToUInt32(Channel6(CurIndex) And BYTEMASK)
+            ProcessShortPacket = GoodData
         End If
 
     End Function
@@ -1594,10 +1594,10 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Private Function ProcessXPV6PlusPacket(ByVal BlockLength As Integer) As Integer
         Dim Gcheck As Boolean = False
-        BadWord = 0 : ProcessXPV6PlusPacket = 3
+        BadWord = 0 : ProcessXPV6PlusPacket = BadPacket
 
         ' Ensure string is the right length
-        If StringToChar(ReadBlock, Chr(&HDD)).Length = BlockLength Then
+        If StringToChar(ReadBlock, Chr(XPADCDataHeader)).Length = BlockLength Then
 
             Gcheck = False
             Channel1(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(0, 1), ReadBlock.Substring(1, 1), Gcheck)
@@ -1611,7 +1611,7 @@ Public Class XPVn_Support
             Gcheck = False
             Channel4(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(6, 1), ReadBlock.Substring(7, 1), Gcheck)
             If Gcheck Then Exit Function
-            ProcessXPV6PlusPacket = 0 'data processed
+            ProcessXPV6PlusPacket = GoodData 'data processed
 
         End If
     End Function
@@ -1640,7 +1640,7 @@ Public Class XPVn_Support
         AnyBadData = False
         Dim i As Integer
         'Used to see of there is bad data somewhere along the way.
-        For i = 1 To 11
+        For i = 1 To LogArray
             If BadSample(i) <> 0 Then AnyBadData = True
             If BadPackets(i) <> 0 Then AnyBadData = True
         Next
@@ -1671,16 +1671,16 @@ Public Class XPVn_Support
         MainForm.USB_Read_Delay.Enabled = False
         TempReadBlock = USB_read(USBReadStatus)
         ' A read that returns a nonzero status adds nothing to ReadBlock.
-        If USBReadStatus = 0 Then ReadBlock = ReadBlock & TempReadBlock
+        If USBReadStatus = ReadBufferNotEmpty Then ReadBlock = ReadBlock & TempReadBlock
         ' Once a disconnection is flagged, whatever state was pending, handling goes to state 70
         ' (connection complete).
-        If USBDisconnection Then Read_Function = 70
+        If USBDisconnection Then Read_Function = SequenceComplete
         Select Case Read_Function
 
-            Case 193 '"β" command to INFO TICKS, SOFTWARE VERSION and SERIAL NUMBER
+            Case XPGetSwitchStateAndTime '"β" command to INFO TICKS, SOFTWARE VERSION and SERIAL NUMBER
                 If Not Run_Flag Then MainForm.tbSystemInformation.Text = MainForm.tbSystemInformation.Text & StringOfBytes(ReadBlock) & vbCrLf
 
-            Case 12
+            Case ReadBackInfo
                 ' StringToChar returns an empty string when no comma is present, so a reply
                 ' without a comma after its first field is ignored.
                 InfoStatus = StringToChar((Trim(ReadBlock)), (","))
@@ -1691,7 +1691,7 @@ Public Class XPVn_Support
 
                 End If
 
-            Case 13
+            Case ReadBackUpdate
                 'Check to see if the settings are the same
                 InfoStatus = StringToChar((Trim(ReadBlock)), (","))
                 MainForm.tbSystemInformation.Text = ReadBlock
@@ -1700,12 +1700,12 @@ Public Class XPVn_Support
                     XPVnInformation(InfoStatus, DeviceBaudRate)
 
                     UpdateError = 0 'will use this code as an update request code
-                    If Trim(ManufacturerName) <> Trim(SystemInfoString(2)) Then UpdateError = 2
-                    If Trim(SystemInfoString(1)) <> Copyright.Substring(19, 4) Then UpdateError = 1
+                    If Trim(ManufacturerName) <> Trim(SystemInfoString(TrademarkIndex)) Then UpdateError = TrademarkIndex
+                    If Trim(SystemInfoString(CopyRightYearIndex)) <> Copyright.Substring(19, 4) Then UpdateError = CopyRightYearIndex
 
-                    If Trim(ModelNumber) <> Trim(SystemInfoString(3)) Then UpdateError = 3 'I.E. Model number or date updated on XPVn
-                    If Trim(SerialNumber) <> Trim(SystemInfoString(5)) Then UpdateError = 5
-                    If Trim(VersionNumber) <> Trim(SystemInfoString(4)) Then UpdateError = 4
+                    If Trim(ModelNumber) <> Trim(SystemInfoString(ModelNumberIndex)) Then UpdateError = ModelNumberIndex 'I.E. Model number or date updated on XPVn
+                    If Trim(SerialNumber) <> Trim(SystemInfoString(SerialNumberIndex)) Then UpdateError = SerialNumberIndex
+                    If Trim(VersionNumber) <> Trim(SystemInfoString(VersionNumberIndex)) Then UpdateError = VersionNumberIndex
 
                     'Display error message
                     If UpdateError <> 0 Then
@@ -1720,21 +1720,21 @@ Public Class XPVn_Support
                         DeviceInformation.ProgressTimer.Enabled = False
 
                         'not updating
-                        VersionNumber = SystemInfoString(4) : SerialNumber = SystemInfoString(5)
-                        ModelNumber = SystemInfoString(3) : ManufacturerName = SystemInfoString(2)
+                        VersionNumber = SystemInfoString(VersionNumberIndex) : SerialNumber = SystemInfoString(SerialNumberIndex)
+                        ModelNumber = SystemInfoString(ModelNumberIndex) : ManufacturerName = SystemInfoString(TrademarkIndex)
                     Else
                         'No error, update the log file
-                        XPVn(58, DeviceBaudRate)
+                        XPVn(WriteInformation, DeviceBaudRate)
                     End If
                     ReadUpdatedSerialNumber = False
 
                 End If
 
-            Case 10
+            Case ReadSystemInfo
                 'New Chip or System plain crashed.
 
                 'XPVn Baud rate
-                If DeviceBaudRate = 1000000 Or DeviceBaudRate = 500000 Then
+                If DeviceBaudRate = B1Mbps Or DeviceBaudRate = B500kbps Then
                     '" InfoStatus received = string {"????-??-??", "????????", "FACTORY", "TAMPERED", "EMPTY"}
 
                     InfoStatus = StringToChar((Trim(ReadBlock)), (","))
@@ -1749,21 +1749,21 @@ Public Class XPVn_Support
                             Case True
 
                             Case False 'No configuration or tamper proof flagged sent from XPVn device
-                                XPVn(&HFF, DeviceBaudRate)
+                                XPVn(ForceHardwareReset, DeviceBaudRate)
                         End Select
 
-                        If PCB_Options = "" Then XPVn(&HFF, DeviceBaudRate) Else XPVn(20, DeviceBaudRate)
+                        If PCB_Options = "" Then XPVn(ForceHardwareReset, DeviceBaudRate) Else XPVn(ReadCalInfo, DeviceBaudRate)
                     End If
                 End If
 
 
-                If DeviceBaudRate = 115000 Then
+                If DeviceBaudRate = B115kbps Then
                     'Read information block (firmware version and serial number)
 
-                    If ReadBlock.Length < 5 Then
+                    If ReadBlock.Length < XPIdLength Then
                         InitialisationTryCounter = InitialisationTryCounter + 1
                         ExecutingInitialisation = False
-                    ElseIf ReadBlock.Substring(0, 1) = Chr(&HDF) Then
+                    ElseIf ReadBlock.Substring(0, 1) = Chr(XPIdHeader) Then
                         ' At 115000 a reply of five or more bytes beginning with 0xDF is the only
                         ' sign that an XPV6 answered.
                         XPV6Found = True : ExecutingInitialisation = True
@@ -1787,30 +1787,30 @@ Public Class XPVn_Support
                         Copyright = "" 'Corresponds in position to the copyright data in the XPV7 and XPV8
                         PCB_Options = "12578ACEHIKMORSU"
 
-                        XPVn(70, DeviceBaudRate)
+                        XPVn(SequenceComplete, DeviceBaudRate)
                     End If
 
                 End If
                 ' With no usable reply, the info request is retried. After more than three tries
                 ' the port is closed and the next baud rate in the cycle is tried.
                 If Not ExecutingInitialisation Then
-                    MainForm.Text = ShowXPVnStatus(False, -4, False)
-                    XPVn(10, DeviceBaudRate)
-                    If InitialisationTryCounter > 3 Then Close_USB_Port() : TryNewDevice(DeviceBaudRate)
+                    MainForm.Text = ShowXPVnStatus(False, Connected, False)
+                    XPVn(ReadSystemInfo, DeviceBaudRate)
+                    If InitialisationTryCounter > TryCountMax Then Close_USB_Port() : TryNewDevice(DeviceBaudRate)
                 End If
 
-            Case 20
+            Case ReadCalInfo
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop on USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop on USB Connection
                 ElseIf Not XPVn_Cal_Data() Then
-                    XPVn(255, DeviceBaudRate)
+                    XPVn(ForceHardwareReset, DeviceBaudRate)
                 ElseIf GetVersion(VersionNumber) > 2506 Then
-                    XPVn(43, DeviceBaudRate) 'Proceed to get the A/D system clock frequency
+                    XPVn(ReadADClock, DeviceBaudRate) 'Proceed to get the A/D system clock frequency
                 Else
-                    XPVn(70, DeviceBaudRate)
+                    XPVn(SequenceComplete, DeviceBaudRate)
                 End If
 
-            Case 25 'Test for the awake flag. Do not set new configuration until XPV7 responds
+            Case IsXPVnAwake 'Test for the awake flag. Do not set new configuration until XPV7 responds
                 'correctly.
                 If StringToChar((Trim(ReadBlock)), (",")) <> "XPV7 AWAKE" Then
                     AutoCheckOfXPV7 = False
@@ -1818,87 +1818,87 @@ Public Class XPVn_Support
                     AutoCheckOfXPV7 = True
                 End If
 
-            Case 43
+            Case ReadADClock
                 'Find out what the AD clock frequency is
                 ADClock = Trim(ReadBlock)
                 ' A reply longer than three characters re-requests the clock. The state machine
                 ' only moves on to 70 when the reply is three characters or fewer.
-                If ADClock.Length > 3 Then UpdateADCLock = False : ReadBlock = "" : XPVn(43, DeviceBaudRate) Else UpdateADCLock = True : XPVn(70, DeviceBaudRate)
+                If ADClock.Length > 3 Then UpdateADCLock = False : ReadBlock = "" : XPVn(ReadADClock, DeviceBaudRate) Else UpdateADCLock = True : XPVn(SequenceComplete, DeviceBaudRate)
 
-            Case 250
+            Case ResetComplete
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop on USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop on USB Connection
                 Else
-                    XPVn(10, DeviceBaudRate) : WaitFor_mS(10)
+                    XPVn(ReadSystemInfo, DeviceBaudRate) : WaitFor_mS(10)
                 End If
 
-            Case 56
+            Case AllowUnconfigure
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop to USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop to USB Connection
                 Else
-                    XPVn(57, DeviceBaudRate) : WaitFor_mS(10)
+                    XPVn(UnconfigureDevice, DeviceBaudRate) : WaitFor_mS(10)
                 End If
 
-            Case 57
+            Case UnconfigureDevice
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop to USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop to USB Connection
                 End If
 
-            Case 5
+            Case ForceColdStart
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop to USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop to USB Connection
                 Else
-                    XPVn(10, DeviceBaudRate) : WaitFor_mS(10)
+                    XPVn(ReadSystemInfo, DeviceBaudRate) : WaitFor_mS(10)
                 End If
 
-            Case 252
-                Read_Function = 252
+            Case ForceResetHold
+                Read_Function = ForceResetHold
 
-            Case 255
+            Case ForceHardwareReset
                 'Try another baud rate.
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop to USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop to USB Connection
                 Else
                     ' A restart runs as a chain of timed states: line reset False (255), then True
                     ' (254), then a 500 ms wait for a new device (253), then an info request (250
                     ' → 10).
-                    Read_Function = 254 : USB_Reset_Line(False) : WaitFor_mS(10)
+                    Read_Function = ForceResetLow : USB_Reset_Line(False) : WaitFor_mS(10)
                 End If
 
-            Case 254 'Lower the data rate and reset
-                Read_Function = 253 : USB_Reset_Line(True) : WaitFor_mS(10)
+            Case ForceResetLow 'Lower the data rate and reset
+                Read_Function = ForceResetHigh : USB_Reset_Line(True) : WaitFor_mS(10)
 
-            Case 253 'Wait to see if a new device is going to come online
-                Read_Function = 250 : WaitFor_mS(500)
+            Case ForceResetHigh 'Wait to see if a new device is going to come online
+                Read_Function = ResetComplete : WaitFor_mS(500)
 
             ' Reopens and empties both channels before rejoining the restart chain at 250.
-            Case 251
+            Case ForceSoftwareReset
                 'Empty USB data channel
-                Open_USB_Device(DeviceBaudRate) : Purge(2) : Read_Function = 250 : WaitFor_mS(50)
+                Open_USB_Device(DeviceBaudRate) : Purge(USBandPACKET) : Read_Function = ResetComplete : WaitFor_mS(50)
 
-            Case 40
+            Case SendAveraging
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop to USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop to USB Connection
                 Else
 
                     ' The reply is handled by state 41, which has no case below, so the sequence
                     ' ends there.
                     Open_USB_Device(DeviceBaudRate)
-                    Read_Function = 41
+                    Read_Function = GetOneSample
                     UsbWriteFlag = True
                     USB_write("B" & CarriageReturn)
                     WaitFor_mS(1000)
 
                 End If
 
-            Case 55
+            Case EEPROMWrite
                 'Repeat command after reset
-                XPVn(255, DeviceBaudRate)
+                XPVn(ForceHardwareReset, DeviceBaudRate)
 
-            Case 51
+            Case EEPROMReading
                 'Read EEPROM
                 If USBDisconnection Then
-                    XPVn(70, DeviceBaudRate) 'No data flow loop to USB Connection
+                    XPVn(SequenceComplete, DeviceBaudRate) 'No data flow loop to USB Connection
                 Else
                     'ReadEEPROM routine
                     For i = 0 To 255
@@ -1910,36 +1910,36 @@ Public Class XPVn_Support
                     ' EEBLOCK*256). For example, page 2 value 5 lands at 517. A value above 255
                     ' makes CByte throw OverflowException.
                     EEBLOCK = EEBLOCK + 1
-                    XPVn(51, DeviceBaudRate)
+                    XPVn(EEPROMReading, DeviceBaudRate)
                 End If
 
-            Case 52 : Read_Function = 70 : WaitFor_mS(10)
+            Case EEReadAll : Read_Function = SequenceComplete : WaitFor_mS(10)
 
-            Case 70
+            Case SequenceComplete
                 'Indicates no data coming from the port
                 MainForm.ConnectionComplete()
 
                 'ReadAllCalibrationData
-            Case 61
+            Case UpdateModelNumber
                 ' Identity writes are chained: VM (61), VT (60), VY (62), VV (63), VS (64), VR
                 ' (65). Then state 13 reads the block back and compares it.
-                XPVn(60, DeviceBaudRate)
-            Case 60
-                XPVn(62, DeviceBaudRate)
-            Case 62
-                XPVn(63, DeviceBaudRate)
-            Case 63
-                XPVn(64, DeviceBaudRate)
-            Case 64
-                XPVn(65, DeviceBaudRate)
-            Case 65
-                XPVn(13, DeviceBaudRate)
+                XPVn(UpdateTradeMark, DeviceBaudRate)
+            Case UpdateTradeMark
+                XPVn(UpdateOptions, DeviceBaudRate)
+            Case UpdateOptions
+                XPVn(UpdateVersionNumber, DeviceBaudRate)
+            Case UpdateVersionNumber
+                XPVn(UpdateSerialNumber, DeviceBaudRate)
+            Case UpdateSerialNumber
+                XPVn(UpdateCopyRightYear, DeviceBaudRate)
+            Case UpdateCopyRightYear
+                XPVn(ReadBackUpdate, DeviceBaudRate)
 
                 '//////////////////////////////////////// disabled commands///////////////////////////////////////////////        
-            Case 90, 42
-            Case 58
+            Case UpdateDA, SetSampleLimit
+            Case WriteInformation
                 DeviceInformation.UpdateLogFile()
-            Case 66
+            Case UpdateDateStamp
                 'XPV7 and XPV8 end of IA commands
         End Select
 
@@ -2094,17 +2094,17 @@ Public Class XPVn_Support
         Select Case TryBaudRate
             ' The cycle is 1000000 → 500000 → 115000 → 1000000. Each step changes the information
             ' request along with the rate.
-            Case 1000000
-                DeviceBaudRate = 500000 : ReadSystemInformation = XPVnReadSystemInfo
+            Case B1Mbps
+                DeviceBaudRate = B500kbps : ReadSystemInformation = XPVnReadSystemInfo
 
-            Case 500000
-                DeviceBaudRate = 115000 : ReadSystemInformation = Chr(&HCF)
+            Case B500kbps
+                DeviceBaudRate = B115kbps : ReadSystemInformation = Chr(XPReqsysinfo)
 
-            Case 115000 '(XPV6 Baud rate)
-                DeviceBaudRate = 1000000 : ReadSystemInformation = XPVnReadSystemInfo
+            Case B115kbps '(XPV6 Baud rate)
+                DeviceBaudRate = B1Mbps : ReadSystemInformation = XPVnReadSystemInfo
 
         End Select
-        XPVn(255, DeviceBaudRate)
+        XPVn(ForceHardwareReset, DeviceBaudRate)
     End Sub
 
 
@@ -2148,7 +2148,7 @@ Public Class XPVn_Support
     Public Function GetProductCode(ByVal ProductString As String) As Integer
         ' The last matching name wins. No match returns 0.
         GetProductCode = 0
-        For i = 1 To 17
+        For i = 1 To ProductNumber
             If ProductName(i) = ProductString Then GetProductCode = i
         Next
     End Function
@@ -2186,81 +2186,81 @@ Public Class XPVn_Support
         'Select dcodes I.E. devices
 
         Select Case Dcode
-            Case 2, 3, 4 'XPV6 devices
+            Case XPV6, XPV6KMS, XPV6BMS 'XPV6 devices
                 'For option index see XPV7 Installed option names and other details found near the top
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = False : OptionList(4) = True
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = False : OptionList(11) = False : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = False : OptionList(15) = False : OptionList(16) = False
-            Case 5 'Force
+            Case Force_2_200Hz 'Force
                 OptionList(1) = False : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = False : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = False : OptionList(15) = False : OptionList(16) = False
-            Case 6 'Force 3
+            Case Force_3_200Hz 'Force 3
                 OptionList(1) = False : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = True : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = False : OptionList(15) = False : OptionList(16) = False
-            Case 7 'Curve 3
+            Case Curve_3_200Hz 'Curve 3
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = False
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = True : OptionList(14) = False : OptionList(15) = False : OptionList(16) = False
-            Case 8 '400S 200Hz
+            Case P400S_200Hz '400S 200Hz
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = True
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = False : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = False : OptionList(15) = False : OptionList(16) = False
-            Case 9 '400S 600Hz
+            Case P400S_600Hz '400S 600Hz
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = True
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = False : OptionList(12) = True
                 OptionList(13) = False : OptionList(14) = False : OptionList(15) = False : OptionList(16) = False
-            Case 10 '400S+ 1000 READS PER SEC
+            Case P400S_1000Hz '400S+ 1000 READS PER SEC
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = True
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = False : OptionList(12) = True
                 OptionList(13) = False : OptionList(14) = True : OptionList(15) = False : OptionList(16) = False
 
-            Case 11 'Force2 - 1000 READS PER SEC
+            Case Force_2_1000Hz 'Force2 - 1000 READS PER SEC
                 OptionList(1) = False : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = False : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = True : OptionList(15) = False : OptionList(16) = False
-            Case 12 'Force3 - 1000 READS PER SEC
+            Case Force_3_1000Hz 'Force3 - 1000 READS PER SEC
                 OptionList(1) = False : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = True : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = True : OptionList(15) = False : OptionList(16) = False
 
-            Case 13 'Curve 3 1000 READS PER SEC
+            Case Curve_3_1000Hz 'Curve 3 1000 READS PER SEC
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = False
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = True : OptionList(14) = True : OptionList(15) = False : OptionList(16) = False
-            Case 14 '400S XPV8
+            Case P400S_1000Hz_XPV8 '400S XPV8
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = True
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = False : OptionList(12) = True
                 OptionList(13) = False : OptionList(14) = True : OptionList(15) = True : OptionList(16) = False
 
-            Case 15 'Force 2 XPV8 1000sps
+            Case Force_2_1000Hz_XPV8 'Force 2 XPV8 1000sps
                 OptionList(1) = False : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = False : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = False : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = True : OptionList(15) = True : OptionList(16) = False
-            Case 16 'Force 3 1000 READS PER SEC XPV8
+            Case Force_3_1000Hz_XPV8 'Force 3 1000 READS PER SEC XPV8
                 OptionList(1) = False : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = False
                 OptionList(9) = True : OptionList(10) = True : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = False : OptionList(14) = True : OptionList(15) = True : OptionList(16) = False
-            Case 17 'Curve 3 1000 READS PER SEC XPV8
+            Case Curve_3_1000Hz_XPV8 'Curve 3 1000 READS PER SEC XPV8
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = True : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = False
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = True : OptionList(12) = False
                 OptionList(13) = True : OptionList(14) = True : OptionList(15) = True : OptionList(16) = False
-            Case 1 'Custom option
+            Case CustomSelection 'Custom option
                 OptionList(1) = True : OptionList(2) = True : OptionList(3) = False : OptionList(4) = False
                 OptionList(5) = True : OptionList(6) = False : OptionList(7) = True : OptionList(8) = True
                 OptionList(9) = False : OptionList(10) = True : OptionList(11) = False : OptionList(12) = True
@@ -2276,14 +2276,14 @@ Public Class XPVn_Support
 
 
     Public Function OptionToDevice(ByVal XPV6Type As Integer) As Integer
-        OptionToDevice = -6
+        OptionToDevice = DeviceError
         'XPV6 wins the devices and errors are only checked if the XPV6 is not found.
         If XPV6Found Then
             ' A found XPV6 wins over every error state. Types other than 3 and 4 map to 2.
             Select Case XPV6Type
-                Case 3 : OptionToDevice = 3
-                Case 4 : OptionToDevice = 4
-                Case Else : OptionToDevice = 2
+                Case XPV6KMS : OptionToDevice = XPV6KMS
+                Case XPV6BMS : OptionToDevice = XPV6BMS
+                Case Else : OptionToDevice = XPV6
             End Select
             Exit Function
         End If
@@ -2291,44 +2291,44 @@ Public Class XPVn_Support
         ' Errors are checked in this order: disconnected, not found, unconfigured, tampered. A
         ' preprogrammed unit whose options match no row stays -6.
         If USBDisconnection Then
-            OptionToDevice = -3
+            OptionToDevice = Disconnection
         ElseIf Not XPVnFound Then
-            OptionToDevice = -5
+            OptionToDevice = NotFound
         ElseIf XPVnNotConfigured Then
-            OptionToDevice = -2
+            OptionToDevice = NotInitialised
         ElseIf IllegalWrite Then
-            OptionToDevice = -1
+            OptionToDevice = UnAuthorisedChange
         Else
             If PreProg Then
                 If OptionList(1) And Not OptionList(8) And Not OptionList(9) And OptionList(13) And Not OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 7
+                    OptionToDevice = Curve_3_200Hz
                 ElseIf OptionList(1) And Not OptionList(8) And Not OptionList(9) And OptionList(13) And OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 13
+                    OptionToDevice = Curve_3_1000Hz
                 ElseIf OptionList(1) And Not OptionList(8) And Not OptionList(9) And OptionList(13) And OptionList(14) And OptionList(15) Then
-                    OptionToDevice = 17
+                    OptionToDevice = Curve_3_1000Hz_XPV8
                 ElseIf Not OptionList(1) And Not OptionList(8) And OptionList(9) And Not OptionList(10) And Not OptionList(13) And Not OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 5
+                    OptionToDevice = Force_2_200Hz
                 ElseIf Not OptionList(1) And Not OptionList(8) And OptionList(9) And Not OptionList(10) And Not OptionList(13) And OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 11
+                    OptionToDevice = Force_2_1000Hz
                 ElseIf Not OptionList(1) And Not OptionList(8) And OptionList(9) And Not OptionList(10) And Not OptionList(13) And OptionList(14) And OptionList(15) Then
-                    OptionToDevice = 15
+                    OptionToDevice = Force_2_1000Hz_XPV8
                 ElseIf Not OptionList(1) And Not OptionList(8) And OptionList(9) And OptionList(10) And Not OptionList(13) And Not OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 6
+                    OptionToDevice = Force_3_200Hz
                 ElseIf Not OptionList(1) And Not OptionList(8) And OptionList(9) And OptionList(10) And Not OptionList(13) And OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 12
+                    OptionToDevice = Force_3_1000Hz
                 ElseIf Not OptionList(1) And Not OptionList(8) And OptionList(9) And OptionList(10) And Not OptionList(13) And OptionList(14) And OptionList(15) Then
-                    OptionToDevice = 16
+                    OptionToDevice = Force_3_1000Hz_XPV8
                 ElseIf OptionList(1) And OptionList(8) And Not OptionList(9) And Not OptionList(12) And Not OptionList(13) And Not OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 8
+                    OptionToDevice = P400S_200Hz
                 ElseIf OptionList(1) And OptionList(8) And Not OptionList(9) And OptionList(12) And Not OptionList(13) And Not OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 9
+                    OptionToDevice = P400S_600Hz
                 ElseIf OptionList(1) And OptionList(8) And Not OptionList(9) And Not OptionList(13) And OptionList(14) And Not OptionList(15) Then
-                    OptionToDevice = 10
+                    OptionToDevice = P400S_1000Hz
                 ElseIf OptionList(1) And OptionList(8) And Not OptionList(9) And Not OptionList(13) And OptionList(14) And OptionList(15) Then
-                    OptionToDevice = 14
+                    OptionToDevice = P400S_1000Hz_XPV8
                 End If
             End If
-            If IllegalWrite Then OptionToDevice = -1
+            If IllegalWrite Then OptionToDevice = UnAuthorisedChange
         End If
     End Function
 
@@ -2342,10 +2342,10 @@ Public Class XPVn_Support
         UsbWrittenFlag = True
         ' Device -5 means nothing has been identified yet. Once RestartCounter has gone negative,
         ' a restart is requested before this write.
-        If Device = -5 Then
+        If Device = NotFound Then
 
             'Something wrong with XPV6 connection - Try other ports
-            If RestartCounter < 0 Then XPVn(255, DeviceBaudRate)
+            If RestartCounter < 0 Then XPVn(ForceHardwareReset, DeviceBaudRate)
 
             USB_write(OutputString)
             '//Send output to a file if Log flag is set}
@@ -2413,7 +2413,7 @@ Public Class XPVn_Support
         If XPV6Found AndAlso Not Run_Flag Then
             ' XPV6 command codes (192 to 206) go to XPV6Command only while not streaming. While
             ' Run_Flag is set they reach no case below, though Purge(2) still empties the input.
-            If Function_Type >= 192 And Function_Type < 207 Then
+            If Function_Type >= XPCmdMin And Function_Type < XPCmdMax Then
                 'NOT NEW 1 Byte only commands
                 XPV6Command(Function_Type, LocalBaudRate)
 
@@ -2425,7 +2425,7 @@ Public Class XPVn_Support
 
             End If
         End If
-        If Function_Type <> 90 And (Function_Type < 192 Or Function_Type >= 207) Then
+        If Function_Type <> UpdateDA And (Function_Type < XPCmdMin Or Function_Type >= XPCmdMax) Then
             ' Every function type except 90 and the XPV6 codes reopens the device at LocalBaudRate
             ' and makes it the new DeviceBaudRate. For those the second argument is the D/A value
             ' or the XPV6 data, not a rate.
@@ -2436,114 +2436,114 @@ Public Class XPVn_Support
         ' anything unread, so ReadBlock then holds only the reply to this command. Purge also
         ' zeroes all bad-packet and bad-checksum counters. A D/A value sent while streaming
         ' purges nothing, so the stream's unread samples are kept.
-        Read_Function = Function_Type : If Function_Type <> 90 Or Not Run_Flag Then Purge(2)
+        Read_Function = Function_Type : If Function_Type <> UpdateDA Or Not Run_Flag Then Purge(USBandPACKET)
 
         If USBDisconnection Then
             'Don't allow this function run if the USB disconnection is set true and the
             'read function is normal
-            If Function_Type = 70 Then WaitFor_mS(10) : Exit Sub
+            If Function_Type = SequenceComplete Then WaitFor_mS(10) : Exit Sub
         End If
 
         Select Case Function_Type
-            Case 90 'New command for setting analog output DA Value
+            Case UpdateDA 'New command for setting analog output DA Value
                 ' The D/A value travels in LocalBaudRate as decimal text, 0 to 4095. While
                 ' streaming, no read delay is armed, so the stream's read timer is left alone.
-                Read_Function = 90
+                Read_Function = UpdateDA
                 'Sends the D to A value to the XPVn
                 SendDataToXPVn(XPVnSendDAdata & Trim(Str(CShort(LocalBaudRate))) & CarriageReturn)
                 If Run_Flag Then Exit Sub
 
                 WaitFor_mS(50)
-            Case 70
+            Case SequenceComplete
                 WaitFor_mS(10)
-            Case 13
+            Case ReadBackUpdate
                 Read_PCB_Info = True : GotXPVnSystemInfo = False
-                SendDataToXPVn(ReadSystemInformation) : WaitFor_mS(600)
-            Case 12 'GetSystemInformation
+                SendDataToXPVn(ReadSystemInformation) : WaitFor_mS(DELAY600MS)
+            Case ReadBackInfo 'GetSystemInformation
                 Read_PCB_Info = True : GotXPVnSystemInfo = False
-                SendDataToXPVn(ReadSystemInformation) : WaitFor_mS(600)
-            Case 10
+                SendDataToXPVn(ReadSystemInformation) : WaitFor_mS(DELAY600MS)
+            Case ReadSystemInfo
                 InitialisationTryCounter = InitialisationTryCounter + 1
                 Read_PCB_Info = True : GotXPVnSystemInfo = False
                 ' RestartCounter counts down with each information request. Once it is negative,
                 ' SendDataToXPVn issues a baud-rate restart (255) before writing while Device is
                 ' still -5.
                 SendDataToXPVn(ReadSystemInformation) : RestartCounter = RestartCounter - 1
-                WaitFor_mS(600)
-            Case 20
+                WaitFor_mS(DELAY600MS)
+            Case ReadCalInfo
                 GotXPV7CalInfo = False
-                SendDataToXPVn(XPVnReadCalInfo) : WaitFor_mS(600)
-            Case 43
+                SendDataToXPVn(XPVnReadCalInfo) : WaitFor_mS(DELAY600MS)
+            Case ReadADClock
                 'Read the AD Clock frequency
                 UpdateADCLock = False : SendDataToXPVn(XPVnReadADClock) : WaitFor_mS(150) 'Just a bit more time
-            Case 30 'ClearTachoMeter
+            Case TachoReset 'ClearTachoMeter
                 SendDataToXPVn(XPVnTachoReset) : WaitFor_mS(50)
-            Case 27
+            Case ForceBurnOutTest
                 'Run Burn out Test
                 SendDataToXPVn(XPVnBurnOutTest) : WaitFor_mS(500)
-            Case 25
+            Case IsXPVnAwake
                 'Test for the awake flag return from XPV7. Do not set new configuration until XPV7 responds correctly.
                 AutoCheckOfXPV7 = False : SendDataToXPVn(XPVnIsItAwake) : WaitFor_mS(50)
 
-            Case 28
+            Case BurnOutOn
                 'Turn on burn out test
                 SendDataToXPVn(XPVnBurnOutOn) : WaitFor_mS(50)
-            Case 42
+            Case SetSampleLimit
                 SendDataToXPVn(XPVnSampleLimit) : WaitFor_mS(50)
-            Case 56 'XPVn LOCK
+            Case AllowUnconfigure 'XPVn LOCK
                 Open_USB_Device(DeviceBaudRate) : SendDataToXPVn("W*" + CarriageReturn) : WaitFor_mS(20)
-            Case 57 'XPVn UNLOCK
+            Case UnconfigureDevice 'XPVn UNLOCK
                 Open_USB_Device(DeviceBaudRate) : SendDataToXPVn("WX" + CarriageReturn) : WaitFor_mS(20)
-            Case 5 'XPVn FLUSH USB BUFFER
+            Case ForceColdStart 'XPVn FLUSH USB BUFFER
                 Open_USB_Device(DeviceBaudRate) : USB_write("XC" + CarriageReturn) : WaitFor_mS(20)
-            Case 255 'BAUD RATE SWITCHING - NORMALLY CALLED TO A NEW DEVICE
+            Case ForceHardwareReset 'BAUD RATE SWITCHING - NORMALLY CALLED TO A NEW DEVICE
                 ' A restart clears every identity flag and sets Device to -5 before the line is
                 ' reset. The 200 ms delay then hands control to state 255 in ServiceUSBReadDelay.
                 ResetDeviceFlags() 'System and serial number initialisations
-                Purge(2) : Open_USB_Device(LocalBaudRate)
+                Purge(USBandPACKET) : Open_USB_Device(LocalBaudRate)
                 USB_Reset_Line(True) : WaitFor_mS(200)
-            Case 252 'BAUD RATE SWITCHING - NORMALLY CALLED TO A NEW DEVICE
-                Read_Function = 252 : ResetDeviceFlags() 'system and SerialNumber initialisations
-                USB_Reset_Line(False) : WaitFor_mS(200) : Purge(0) : Close_USB_Port()
-            Case 50 'ReadEEPROM Start off the read EEPROM by first setting page to 0
-                EEBLOCK = 0 : Read_Function = 51 : SendDataToXPVn(XPVnEEPROMRead) : WaitFor_mS(50)
+            Case ForceResetHold 'BAUD RATE SWITCHING - NORMALLY CALLED TO A NEW DEVICE
+                Read_Function = ForceResetHold : ResetDeviceFlags() 'system and SerialNumber initialisations
+                USB_Reset_Line(False) : WaitFor_mS(200) : Purge(USB) : Close_USB_Port()
+            Case EEPROMRead 'ReadEEPROM Start off the read EEPROM by first setting page to 0
+                EEBLOCK = 0 : Read_Function = EEPROMReading : SendDataToXPVn(XPVnEEPROMRead) : WaitFor_mS(50)
             ' Pages are requested one at a time. EEBLOCK counts pages 0 to 15, and state 52
             ' follows after the sixteenth.
-            Case 51
+            Case EEPROMReading
                 'Handles the fact that the XPVn only stores one EEPROM page at a time
                 If EEBLOCK < 16 Then 'That is 16 pages of 256 bytes.
                     SendDataToXPVn(XPVnEEPROMReading)
                 Else
-                    Read_Function = 52
+                    Read_Function = EEReadAll
                 End If
                 WaitFor_mS(50)
 
 
-            Case 60
-                SendDataToXPVn("VT=" & SystemInfoString(2) & CarriageReturn) : WaitFor_mS(30)
-            Case 61
+            Case UpdateTradeMark
+                SendDataToXPVn("VT=" & SystemInfoString(TrademarkIndex) & CarriageReturn) : WaitFor_mS(DELAY30MS)
+            Case UpdateModelNumber
                 'Model Number
-                SendDataToXPVn("VM=" & SystemInfoString(3) & CarriageReturn) : WaitFor_mS(30)
-            Case 62
-                SendDataToXPVn("VY=" & SystemInfoString(7) & CarriageReturn) : WaitFor_mS(40)
+                SendDataToXPVn("VM=" & SystemInfoString(ModelNumberIndex) & CarriageReturn) : WaitFor_mS(DELAY30MS)
+            Case UpdateOptions
+                SendDataToXPVn("VY=" & SystemInfoString(OptionsIndex) & CarriageReturn) : WaitFor_mS(40)
 
 
-            Case 63
+            Case UpdateVersionNumber
                 'Version Number
-                SendDataToXPVn("VV=" & SystemInfoString(4) & CarriageReturn) : WaitFor_mS(20)
-            Case 64
+                SendDataToXPVn("VV=" & SystemInfoString(VersionNumberIndex) & CarriageReturn) : WaitFor_mS(20)
+            Case UpdateSerialNumber
                 'Serial Number
-                SendDataToXPVn("VS=" & SystemInfoString(5) & CarriageReturn) : WaitFor_mS(30)
-            Case 65
-                SendDataToXPVn("VR=" & SystemInfoString(1) & CarriageReturn) : WaitFor_mS(20)
+                SendDataToXPVn("VS=" & SystemInfoString(SerialNumberIndex) & CarriageReturn) : WaitFor_mS(DELAY30MS)
+            Case UpdateCopyRightYear
+                SendDataToXPVn("VR=" & SystemInfoString(CopyRightYearIndex) & CarriageReturn) : WaitFor_mS(20)
 
 
-            Case 66
+            Case UpdateDateStamp
                 'Stores the calibration status for the XPVn device
 
-                SendDataToXPVn("VN=" & SystemInfoString(6) & CarriageReturn) : WaitFor_mS(30)
+                SendDataToXPVn("VN=" & SystemInfoString(DateStampIndex) & CarriageReturn) : WaitFor_mS(DELAY30MS)
 
-            Case 58
+            Case WriteInformation
                 'Update the log file
                 SendDataToXPVn("WI" & CarriageReturn) : WaitFor_mS(2500)
 
@@ -2555,27 +2555,27 @@ Public Class XPVn_Support
         Dim XPdata2 As Integer = 0
         ' Data above 255 is sent as two bytes, high then low. For example 1000 gives 3 and 232.
         ' Exactly 256 gives 1 and 0.
-        If XPdata > 255 Then XPdata2 = XPdata \ 256 : XPdata = XPdata And 255
+        If XPdata > 255 Then XPdata2 = XPdata \ 256 : XPdata = XPdata And BYTEMASK
 
         ' Both purges zero the bad-packet and bad-checksum counters as well as the buffers.
-        Read_Function = XPCommand : Purge(1) : Purge(2)
+        Read_Function = XPCommand : Purge(PACKET) : Purge(USBandPACKET)
 
         If USBDisconnection Then
             'Don't allow this function run if the USB disconnection is set true and the
             'read function is normal
-            If XPCommand = 70 Then WaitFor_mS(10) : Exit Sub
+            If XPCommand = SequenceComplete Then WaitFor_mS(10) : Exit Sub
         End If
 
         Select Case XPCommand
-            Case 70 : WaitFor_mS(10)
+            Case SequenceComplete : WaitFor_mS(10)
             ' These codes are sent as a single byte. Codes 194, 195 and 203 to 205 are followed by
             ' one or two data bytes.
-            Case 192 To 193, 196 To 202
+            Case XPStop To XPGetSwitchStateAndTime, XPBuzzerOn To XPStopWithoutTimerReset
                 'XPV6 COMMANDS - 1 byte code
                 SendDataToXPVn(Chr(CByte(XPCommand)))
                 If Run_Flag Then Exit Sub
                 WaitFor_mS(100)
-            Case 194 To 195, 203 To 205
+            Case XPBuzzerControl To XPBuzzerDuration, XPdaout To XPADControlBits
                 'XPV6 COMMANDS - command byte followed by data
                 If XPdata2 = 0 Then
                     SendDataToXPVn(Chr(CByte(XPCommand)) & Chr(CByte(XPdata)))
@@ -2601,11 +2601,11 @@ Public Class XPVn_Support
         DeviceToModelNumber = "ERROR"
 
         Select Case Dcode
-            Case -2
+            Case NotInitialised
                 DeviceToModelNumber = ModelNumber
-            Case 2, 3, 4 : DeviceToModelNumber = Model(1)
-            Case 5 To 13 : DeviceToModelNumber = Model(2)
-            Case 14 To 17 : DeviceToModelNumber = Model(3)
+            Case XPV6, XPV6KMS, XPV6BMS : DeviceToModelNumber = Model(1)
+            Case Force_2_200Hz To Curve_3_1000Hz : DeviceToModelNumber = Model(2)
+            Case P400S_1000Hz_XPV8 To Curve_3_1000Hz_XPV8 : DeviceToModelNumber = Model(3)
 
 
         End Select
@@ -2626,14 +2626,14 @@ Public Class XPVn_Support
 
         GetShortDeviceName = DeviceToProduct(Dcode)
         Select Case Dcode
-            Case 2 To 17
+            Case XPV6 To ProductNumber
                 ' The short name is the text before the comma, so "Force 2, 200Hz" gives "Force
                 ' 2".
                 GetShortDeviceName = StringToChar(ProductName(Dcode), ",")
 
-            Case -5 : GetShortDeviceName = "NO USB DEVICE FOUND"
-            Case -4 : GetShortDeviceName = "USB DEVICE CONNECTED"
-            Case -3 : GetShortDeviceName = "USB DEVICE DISCONNECTED"
+            Case NotFound : GetShortDeviceName = "NO USB DEVICE FOUND"
+            Case Connected : GetShortDeviceName = "USB DEVICE CONNECTED"
+            Case Disconnection : GetShortDeviceName = "USB DEVICE DISCONNECTED"
 
         End Select
 
@@ -2645,16 +2645,16 @@ Public Class XPVn_Support
 
         Select Case DCode
 
-            Case -6 : DeviceToProduct = "UNEXPECTED ERROR"
-            Case -5 : DeviceToProduct = "DEVICE NOT FOUND"
-            Case -4 : DeviceToProduct = "DEVICE CONNECTED"
-            Case -3 : DeviceToProduct = "DEVICE DISCONNECTED"
-            Case -2 : If Not OptionList(15) Then DeviceToProduct = Model(2) & " UNCONFIGURED" Else DeviceToProduct = Model(3) & " UNCONFIGURED"
+            Case DeviceError : DeviceToProduct = "UNEXPECTED ERROR"
+            Case NotFound : DeviceToProduct = "DEVICE NOT FOUND"
+            Case Connected : DeviceToProduct = "DEVICE CONNECTED"
+            Case Disconnection : DeviceToProduct = "DEVICE DISCONNECTED"
+            Case NotInitialised : If Not OptionList(15) Then DeviceToProduct = Model(2) & " UNCONFIGURED" Else DeviceToProduct = Model(3) & " UNCONFIGURED"
                 'Tampered with devices
-            Case -1 : DeviceToProduct = "SETTINGS INCORRECT"
-            Case 0 : DeviceToProduct = "WITHDRAWN DEVICE"
-            Case 1 : DeviceToProduct = "CUSTOM SELECTION"
-            Case 2 To 17 : DeviceToProduct = ProductName(DCode)
+            Case UnAuthorisedChange : DeviceToProduct = "SETTINGS INCORRECT"
+            Case WithdrawnDevice : DeviceToProduct = "WITHDRAWN DEVICE"
+            Case CustomSelection : DeviceToProduct = "CUSTOM SELECTION"
+            Case XPV6 To ProductNumber : DeviceToProduct = ProductName(DCode)
             Case Else : DeviceToProduct = "UNDEFINED PRODUCT"
         End Select
     End Function
@@ -2678,28 +2678,28 @@ Public Class XPVn_Support
 
         GetDeviceName = "UNEXPECTED ERROR"
         Select Case FunctionCode
-            Case -5 : GetDeviceName = "NO USB DEVICE FOUND"
-            Case -4 : GetDeviceName = "USB DEVICE CONNECTED"
-            Case -3 : GetDeviceName = "USB DEVICE DISCONNECTED"
-            Case -2
+            Case NotFound : GetDeviceName = "NO USB DEVICE FOUND"
+            Case Connected : GetDeviceName = "USB DEVICE CONNECTED"
+            Case Disconnection : GetDeviceName = "USB DEVICE DISCONNECTED"
+            Case NotInitialised
                 If Not OptionList(15) Then GetDeviceName = Model(2) & " UNCONFIGURED" Else GetDeviceName = Model(3) & " UNCONFIGURED"
-            Case -1
+            Case UnAuthorisedChange
                 'system error code - Internal failure or code has been
                 'Tampered with
                 If Not OptionList(15) Then GetDeviceName = Model(2) & " INVALID CONFIG" Else GetDeviceName = Model(3) & " INVALID CONFIG"
-            Case 0
+            Case WithdrawnDevice
                 GetDeviceName = "DEVICE OUT OF SERVICE"
-            Case 1
+            Case CustomSelection
                 'Temporary device
                 GetDeviceName = "TEMPORARY DEVICE TYPE"
-            Case 2 To 17
+            Case XPV6 To ProductNumber
                 GetDeviceName = ProductName(FunctionCode)
-                If FunctionCode > 4 Then
+                If FunctionCode > XPV6BMS Then
                     'Only do this on NEW devices all below 5 are old devices
                     GetDeviceName = StringToChar(ProductName(FunctionCode), ",") & " " & StringAfterChar(ProductName(FunctionCode), ",")
                     ' Codes 8, 9, 10 and 14 are named as platforms; all other new-device codes are
                     ' named as treadmills.
-                    If FunctionCode = 8 Or FunctionCode = 9 Or FunctionCode = 10 Or FunctionCode = 14 Then
+                    If FunctionCode = P400S_200Hz Or FunctionCode = P400S_600Hz Or FunctionCode = P400S_1000Hz Or FunctionCode = P400S_1000Hz_XPV8 Then
                         GetDeviceName = GetDeviceName + " PLATFORM"
                     Else
                         GetDeviceName = GetDeviceName + " TREADMILL"
@@ -2805,32 +2805,32 @@ Public Class XPVn_Support
 
         ShowXPVnStatus = Trim(HeadingMsg)
         If Logical Then
-            If FunctionCode > 4 Then
-                If GetSerialNumber(True).Length = 10 Then
+            If FunctionCode > XPV6BMS Then
+                If GetSerialNumber(True).Length = SerialNumberLength Then
                     ShowXPVnStatus = ShowXPVnStatus & " -- [Model: " & GetModelNumber() & " Version: " & GetVersionNumber() & " S/N: " & GetSerialNumber(False) & "]"
                 Else
                     ShowXPVnStatus = ShowXPVnStatus & " -- [Model: " & GetModelNumber() & " Version: " & GetVersionNumber() & " S/N: " & SerialNumber & " <- Error]"
 
                 End If
             End If
-            If FunctionCode >= 2 And FunctionCode < 5 Then
+            If FunctionCode >= XPV6 And FunctionCode <= XPV6BMS Then
                 ShowXPVnStatus = ShowXPVnStatus & " -- [Model: " & GetModelNumber() & " Version: " & GetVersionNumber() & " S/N: " & GetSerialNumber(True) & "]"
             End If
         Else
-            If FunctionCode = -5 Then ShowXPVnStatus = ShowXPVnStatus & " -- Interface Unit [NOT FOUND] -- [USB Data Rate: " & GetBaudRate() & "]"
+            If FunctionCode = NotFound Then ShowXPVnStatus = ShowXPVnStatus & " -- Interface Unit [NOT FOUND] -- [USB Data Rate: " & GetBaudRate() & "]"
 
 
-            If FunctionCode = -4 Then ShowXPVnStatus = ShowXPVnStatus & " -- Interface Unit [CONNECTED] -- [Trying USB Data Rate: " & GetBaudRate() & "]"
+            If FunctionCode = Connected Then ShowXPVnStatus = ShowXPVnStatus & " -- Interface Unit [CONNECTED] -- [Trying USB Data Rate: " & GetBaudRate() & "]"
 
 
-            If FunctionCode = -3 Then ShowXPVnStatus = ShowXPVnStatus & " -- Interface Unit [DISCONNECTED]"
+            If FunctionCode = Disconnection Then ShowXPVnStatus = ShowXPVnStatus & " -- Interface Unit [DISCONNECTED]"
 
 
-            If FunctionCode = -2 Then ShowXPVnStatus = ShowXPVnStatus & " -- [Model: " & GetModelNumber() & " Version: " & GetVersionNumber() & " S/N: " & GetSerialNumber(False) & "]"
+            If FunctionCode = NotInitialised Then ShowXPVnStatus = ShowXPVnStatus & " -- [Model: " & GetModelNumber() & " Version: " & GetVersionNumber() & " S/N: " & GetSerialNumber(False) & "]"
         End If
 
         If ShowUSBRate Then
-            If FunctionCode <> -4 Then
+            If FunctionCode <> Connected Then
                 ShowXPVnStatus = ShowXPVnStatus & " -- [USB Data Rate: " & GetBaudRate() & "]"
             End If
         End If
@@ -2847,7 +2847,7 @@ Public Class XPVn_Support
         Dim i, j As Integer
         'Makes a string of letters representing option codes for a translation back to the XPVn.
 
-        If Not OptionList(16) Then j = 16 Else j = 31
+        If Not OptionList(16) Then j = MaxXPV7Option Else j = MaxOption
         ' With every option off, the 16-character result is "03468ACEGIKMOQSU". Option 16 decides
         ' whether 16 or 31 characters are built.
         For i = 1 To j
@@ -3129,7 +3129,7 @@ Public Class XPVn_Support
             If XPV6Found Then OptionList(16) = False : PCB_Options = "12578BCEHIKMORSU"
             ' OptionList(16) is read before its own character is decoded, so the previous value
             ' decides whether 16 or 31 characters are required.
-            If Not OptionList(16) Then J = 16 Else J = 31
+            If Not OptionList(16) Then J = MaxXPV7Option Else J = MaxOption
             If PCB_Options.Length < J Then
                 UpdateOptionList = False
             Else
@@ -3179,8 +3179,8 @@ Public Class XPVn_Support
     Private Function SetOptionsFromDevice(ByVal Strng As String) As Boolean
         Dim i, J As Integer
         SetOptionsFromDevice = True
-        If Not GetOption(16) Then J = 16 Else J = 31 'Defines the number of options that are to be supported
-        If Strng.Length < 31 Then
+        If Not GetOption(16) Then J = MaxXPV7Option Else J = MaxOption 'Defines the number of options that are to be supported
+        If Strng.Length < MaxOption Then
             SetOptionsFromDevice = False
         Else
             For i = 1 To J 'Cycles through all the options.
@@ -3194,7 +3194,7 @@ Public Class XPVn_Support
     Public Sub XPV7ParameterInitialisation(ByVal Samples As Integer)
         Read_PCB_Info = False : Info_flag = False : Calibration_flag = False
 
-        For Index = 1 To 5
+        For Index = 1 To Channels
             Atod_Offset(Index) = 3 : Atod_Gain(Index) = 7 : Atod_Sample_Rate(Index) = Samples
         Next
     End Sub
@@ -3203,7 +3203,7 @@ Public Class XPVn_Support
     Public Sub XPV8ParameterInitialisation(ByVal Samples As Integer)
         Read_PCB_Info = False : Info_flag = False : Calibration_flag = False
 
-        For Index = 1 To 5
+        For Index = 1 To Channels
             Atod_Offset(Index) = 3 : Atod_Gain(Index) = 6 : Atod_Sample_Rate(Index) = Samples
         Next
     End Sub
@@ -3221,9 +3221,9 @@ Public Class XPVn_Support
 
         ' Codes 2 to 4, 5 to 13 and 14 to 17 map to manufacturers 1, 2 and 3. Anything else gives
         ' an empty string.
-        If Dcode >= 2 And Dcode < 5 Then DeviceToManufacturer = Manuf(1)
-        If Dcode > 4 And Dcode < 14 Then DeviceToManufacturer = Manuf(2)
-        If Dcode > 13 And Dcode < 18 Then DeviceToManufacturer = Manuf(3)
+        If Dcode >= XPV6 And Dcode <= XPV6BMS Then DeviceToManufacturer = Manuf(1)
+        If Dcode > XPV6BMS And Dcode < P400S_1000Hz_XPV8 Then DeviceToManufacturer = Manuf(2)
+        If Dcode > Curve_3_1000Hz And Dcode < MaxDevice Then DeviceToManufacturer = Manuf(3)
 
     End Function
 
@@ -3232,7 +3232,7 @@ Public Class XPVn_Support
         Dim Index As Integer
 
         TestOffsetXPV7 = False
-        For Index = 1 To 16
+        For Index = 1 To XPV7Offset
             ' Matching is by exact text, so "-1" and "0" are separate settings and " 8" matches
             ' nothing.
             If NumStr = OffsetXPV7String(Index) Then TestOffsetXPV7 = True : Exit For
@@ -3243,7 +3243,7 @@ Public Class XPVn_Support
 
     Public Function OffsetToXPV7(ByVal Index As Integer) As String
         ' Indexes above 16 fall back to "UNDEF". A negative index throws.
-        If Index > 16 Then Index = 0
+        If Index > XPV7Offset Then Index = 0
 
         OffsetToXPV7 = OffsetXPV7String(Index)
     End Function
@@ -3259,7 +3259,7 @@ Public Class XPVn_Support
         Dim Index As Integer
 
         TestGainXPVn = False
-        For Index = 1 To 8
+        For Index = 1 To XPVnGain
             If NumStr = GainToXPVn(Index) Then TestGainXPVn = True : Exit For
         Next Index
     End Function
@@ -3267,7 +3267,7 @@ Public Class XPVn_Support
 
     Public Function GainToXPVn(ByVal Index As Integer) As String
         ' Indexes above 8 fall back to "UNDEF".
-        If Index > 8 Then Index = 0
+        If Index > XPVnGain Then Index = 0
         GainToXPVn = GainString(Index)
     End Function
 
@@ -3276,7 +3276,7 @@ Public Class XPVn_Support
         Dim Index As Integer
         'test a match from the information block
         TestSampleRateXPV7 = False
-        For Index = 1 To 11
+        For Index = 1 To XPV7Samples
             If NumStr = SampleRateXPV7String(Index) Then TestSampleRateXPV7 = True : Exit For
 
         Next Index
@@ -3284,7 +3284,7 @@ Public Class XPVn_Support
 
 
     Public Function Sample_to_XPV7(ByVal Index As Integer) As String
-        If Index > 11 Then Index = 0
+        If Index > XPV7Samples Then Index = 0
 
         Sample_to_XPV7 = SampleRateXPV7String(Index)
     End Function
@@ -3314,10 +3314,10 @@ Public Class XPVn_Support
         '{if bit 1 set then add 2 }
         '{if bit 2 set then add 2 }
         '{if bit 3 set then add 2 }
-        GetADbytesFromFlags = 0 : If ((Flags) And &H1) = 1 Then GetADbytesFromFlags = GetADbytesFromFlags + 2
-        If ((Flags) And &H2) = 2 Then GetADbytesFromFlags = GetADbytesFromFlags + 2
-        If ((Flags) And &H4) = 4 Then GetADbytesFromFlags = GetADbytesFromFlags + 2
-        If ((Flags) And &H8) = 8 Then GetADbytesFromFlags = GetADbytesFromFlags + 2
+        GetADbytesFromFlags = 0 : If ((Flags) And XPCH1) = XPCH1 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        If ((Flags) And XPCH2) = XPCH2 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        If ((Flags) And XPCH3) = XPCH3 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        If ((Flags) And XPCH4) = XPCH4 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
 
     End Function
 
@@ -3338,7 +3338,7 @@ Public Class XPVn_Support
         TestVersionNumber = True
 
         If XPV6Found Then
-            If XPV6IdBytes(1) = &HDF Then
+            If XPV6IdBytes(1) = XPIdHeader Then
                 ' Both nibbles of the version byte must be decimal digits.
                 If Not TestDigits(CByte(XPV6IdBytes(2) \ 16), 0, 9) Or Not TestDigits(CByte(XPV6IdBytes(2) And &HF), 0, 9) Then TestVersionNumber = False
             End If
@@ -3351,7 +3351,7 @@ Public Class XPVn_Support
     Private Function TestSerialNumber() As Boolean
         TestSerialNumber = True
         If XPV6Found Then
-            If XPV6IdBytes(1) = &HDF Then
+            If XPV6IdBytes(1) = XPIdHeader Then
                 If Not TestDigits(CByte(XPV6IdBytes(3) \ &H10), 0, 9) Or Not TestDigits(CByte(XPV6IdBytes(3) And &HF), 0, 9) Then TestSerialNumber = False
                 ' Each nibble of bytes 3 and 4 must be 0 to 9. Byte 3 is also limited to 01h to
                 ' 52h.
