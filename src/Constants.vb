@@ -44,8 +44,8 @@ Module Constants
     Public Const RxD As Boolean = False
     Public Const TxD As Boolean = True ' transmit_received_data (sub GetFromFiFO)
     '------------------------------------------------------
-    Public Const DefatltUSBReadPeriod As Integer = 30 '30ms
-    Public Const DisonnectWaitPeriod As Integer = 510
+    Public Const DefaultUSBReadPeriod As Integer = 30 '30ms
+    Public Const DisconnectWaitPeriod As Integer = 510
     Public Const RefreshPeriod As Integer = 120       '120ms
     '------------------------------------------------------
     '-------------------------------------------------------------------------

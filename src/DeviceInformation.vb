@@ -522,7 +522,7 @@ Public Class DeviceInformation
             DateStrings(WriteIndex) = (Day.ToString + "/" + Month.ToString + "/" + Year.ToString)
             ' Str puts a leading space before non-negative numbers, and Trim removes it.
             DeviceStrings(WriteIndex) = Trim(Str(Device))
-            MainForm.WriteSerialNumberLogiFile(SerialNumberLogMax)
+            MainForm.WriteSerialNumberLogFile(SerialNumberLogMax)
         End If
 
     End Sub

@@ -2201,7 +2201,7 @@ Public Class MainForm
     '*****************************************************************************************************
     ' write the serial number file to disk
     '*****************************************************************************************************
-    Public Sub WriteSerialNumberLogiFile(ByVal MaxIndex As Integer)
+    Public Sub WriteSerialNumberLogFile(ByVal MaxIndex As Integer)
         Dim LocalIndex As Integer = 1
         Dim writer As StreamWriter
         Dim MyXPVn_Support As New XPVn_Support

@@ -253,7 +253,7 @@ Public TextBoxVisibility As Int32                                   'Contains cu
 Public TreadmillOffset As Int32                                     'Define an offset for M to save having to adjust for Graph channel 2
 Public XPVTEXTHeight As Int32                                       'Number of lines of text written to XPVTEXTBOX
 Public DAUpdateCounter As Int32                                     'Counts the number of fast updates before slow update occurs
-Public DisonnectWaitCounter As Int32                                'Counts the number of update less than required number to declare joint disconnection
+Public DisconnectWaitCounter As Int32                                'Counts the number of update less than required number to declare joint disconnection
 Public ReadStatus As Int32                                          'Value returned from non blocking read as evaluated bytes returned
 Public RunUpdateCounter As Int32                                    'Counts number of fast updates before slow update occurs during Run process
 Public XPV6Product As Int32                                         'Defines XPV6+ experimental mode

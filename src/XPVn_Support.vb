@@ -62,12 +62,12 @@ Public Class XPVn_Support
     ''' </param>
     ''' <returns>240 = Error message if function fails</returns>
     ''' <remarks></remarks>
-    Public Function SetADChennelFlags(ByVal EnableFlags As Integer) As Integer
+    Public Function SetADChannelFlags(ByVal EnableFlags As Integer) As Integer
         ' Only bits 0 to 3 are kept, so 1Fh becomes 15. The function returns 240 when no XPV6 is
         ' open.
         EnableFlags = CByte(EnableFlags And 15)
-        SetADChennelFlags = 240 : If Not IsXPV6Function() Then Exit Function
-        SetADChennelFlags = EnableFlags : XPV6ADChannelFlags = EnableFlags
+        SetADChannelFlags = 240 : If Not IsXPV6Function() Then Exit Function
+        SetADChannelFlags = EnableFlags : XPV6ADChannelFlags = EnableFlags
     End Function
 
 

@@ -138,7 +138,7 @@ Public Class lDispCh
         End If
 
         'Take the incoming channels from user and set the valid flags.
-        TempData = PictureBoxManipulator.SetADChennelFlags(LocalChannels)
+        TempData = PictureBoxManipulator.SetADChannelFlags(LocalChannels)
 
         'Determine if no channels selected. If so, stop A/D operation,
         'otherwise update the A/D configuration.
