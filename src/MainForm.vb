@@ -64,9 +64,9 @@ Public Class MainForm
             ClearZeroValues()
             ' -5 means no device. The flags are cleared before the title is set, so the title
             ' reads NOT FOUND. Polling continues and the USB information menu stays disabled.
-            If Device = -5 Then MyXPVn_Support.ResetDeviceFlags()
+            If Device = NotFound Then MyXPVn_Support.ResetDeviceFlags()
             SetXPVTEXTFromDevice(Device)
-            If Device = -5 Then
+            If Device = NotFound Then
                 lRunStop.Text = ShowRunning(False, Device, True)
                 USBConnectionTimer.Enabled = True
                 USBToolStripMenuItem.Enabled = False
@@ -77,11 +77,11 @@ Public Class MainForm
                 If RestartCounter Then
                     MyXPVn_Support.StartingDevice(StartingBaudRate)
                 Else
-                    Device = -5
+                    Device = NotFound
                     MyXPVn_Support.ResetDeviceFlags()
                     USBConnectionTimer.Enabled = True
                     USBToolStripMenuItem.Enabled = False
-                    RestartCounter = 12
+                    RestartCounter = RESTART
                 End If
             End If
         End If
@@ -91,8 +91,8 @@ Public Class MainForm
     '**********************************************************************************************************
     Public Sub ResetDisplayFeatures()
         ' Codes below -4 (no device) also clear the info boxes.
-        If Device < -4 Then tbSystemInformation.Text = ""
-        If Device < -4 Then tbADSettings.Text = ""
+        If Device < Connected Then tbSystemInformation.Text = ""
+        If Device < Connected Then tbADSettings.Text = ""
         lRunStop.Text = ShowRunning(False, Device, True)
         lPackets.Text = ShowPacket(False, Device)
         buttonStartStop.Text = "Start Data Stream  "
@@ -101,7 +101,7 @@ Public Class MainForm
         buttonStartStop.Enabled = False
         buttonZero.Enabled = False
         ' Codes below 2 force the empty bar layout.
-        If Device < 2 Then DeviceType(-5)
+        If Device < XPV6 Then DeviceType(NotFound)
         cbChannelEnable1.ForeColor = Color.Peru
         cbChannelEnable2.ForeColor = Color.Peru
         cbChannelEnable3.ForeColor = Color.Peru
@@ -111,7 +111,7 @@ Public Class MainForm
 
         ' BarScale 1 is the full 65536-count range until DeviceToBarScale sets a device scale.
         Dim cnt As Integer
-        For cnt = 1 To 5 Step 1
+        For cnt = 1 To Channels Step 1
             BarScale(cnt) = 1
         Next
     End Sub
@@ -130,14 +130,14 @@ Public Class MainForm
             MyXPVn_Support.ResetDeviceFlags()
             USBConnectionTimer.Enabled = True
             USBDisconnection = False
-            Device = -5
+            Device = NotFound
             USBToolStripMenuItem.Enabled = False
         End If
 
         If MyXPVn_Support.UpdateOptionList Then
             Device = MyXPVn_Support.OptionToDevice(XPV6Product)
             MyXPVn_Support.DeviceToStartStop(Device)
-            MyXPVn_Support.Purge(4)
+            MyXPVn_Support.Purge(ALL)
             EnableXPVTESTControls()
             SetXPVTEXTFromDevice(Device)
             InitialiseTheDisplay()
@@ -152,7 +152,7 @@ Public Class MainForm
         Else
             ' When the option list cannot be read, this makes the same XPVn(255, ...) call the
             ' Reset menu makes after closing the port.
-            MyXPVn_Support.XPVn(255, DeviceBaudRate)
+            MyXPVn_Support.XPVn(ForceHardwareReset, DeviceBaudRate)
         End If
     End Sub
     '**********************************************************************************************************
@@ -166,7 +166,7 @@ Public Class MainForm
         ' hsDAChannel_Scroll reloads the counter to 4 on each slider move.
         DAUpdateCounter = DAUpdateCounter - 1
         If DAUpdateCounter = 0 Then
-            DAUpdateCounter = 4
+            DAUpdateCounter = DELAY120
             If Not SysFail Then MyXPVn_Support.DAoutput(DtoAValue)
         End If
 
@@ -190,7 +190,7 @@ Public Class MainForm
             USB_Read_Period.Enabled = False
             Device = MyXPVn_Support.OptionToDevice(XPV6Product)
             LastDevice = Device
-            USBConnectionTimer.Interval = 510
+            USBConnectionTimer.Interval = DisconnectWaitPeriod
             USBConnectionTimer.Enabled = True
             UpdateChannels = False
             UpdateHeartRate = False
@@ -244,7 +244,7 @@ Public Class MainForm
         Dim MyXPVn_Support As New XPVn_Support
         If Not Run_Flag Then
             InitialiseTheDisplay()
-            MyXPVn_Support.Purge(5)
+            MyXPVn_Support.Purge(LOGGING)
             ' The logged samples window is unavailable while streaming and is re-enabled in
             ' StopStreaming.
             frmLoggingDisplay.Enabled = False
@@ -264,13 +264,13 @@ Public Class MainForm
             FlowStatus = MyXPVn_Support.StartDataFlow
             ' Only this exact status string counts as started. Any other leaves the buttons and
             ' labels in the stopped state.
-            If FlowStatus = "USB open." Then
+            If FlowStatus = USBisOpen Then
                 ' Sample indexes start at 1, and ReadDataStream shows CurIndex 1 as zero samples.
                 CurIndex = 1
                 LastIndex = CurIndex
                 SampleCount = 1
                 UpdateSampleRateDisplay = False
-                samples = 32000
+                samples = DataArraySize
                 SampleRate = MyXPVn_Support.GetADSamplingRate
                 AlreadyStopped = False
                 ProgressBarUpdateCounter = 4
@@ -320,7 +320,7 @@ Public Class MainForm
         Dim MyXPVn_Support As New XPVn_Support
         ' The flow is stopped before the XPVn(252, ...) call and before the settings are saved.
         If Run_Flag Then MyXPVn_Support.StopDataFlow()
-        MyXPVn_Support.XPVn(252, StartingBaudRate)
+        MyXPVn_Support.XPVn(ForceResetHold, StartingBaudRate)
         My.Settings.AccessLevel = AccessLevel
         ' Access levels below 2 are saved as 0, so S/N access never survives a restart.
         ' XPVTEST_Load applies the same rule.
@@ -393,20 +393,20 @@ Public Class MainForm
             ' -3 hides the tacho fields, 0 shows a fault and 1 a count. -2 and any other value
             ' leave the fields as they were. The count is filled in only for status 1.
             Select Case LastTachoStatus
-                Case -3
+                Case NODEVICE
                     lTacho.Visible = False
                     tbTachoCount.Visible = False
-                Case -2
-                Case 0
+                Case DATAERROR
+                Case DEVICEFAULT
                     lTacho.Text = "Tacho Fault:"
                     lTacho.Visible = True
                     tbTachoCount.Visible = True
-                Case 1
+                Case DEVICEOK
                     lTacho.Text = "Tacho Count:"
                     lTacho.Visible = True
                     tbTachoCount.Visible = True
             End Select
-            If LastTachoStatus = 1 Then
+            If LastTachoStatus = DEVICEOK Then
                 tbTachoCount.Text = Convert.ToString(Tachosample(CurIndex))
             Else
                 tbTachoCount.Text = ""
@@ -425,14 +425,14 @@ Public Class MainForm
             ' a transmitter code. -2 changes nothing. Only statuses of 0 or more show a BPM
             ' reading.
             Select Case LastHeartRateStatus
-                Case -3
+                Case NODEVICE
                     tbHeartRateStatus.Text = "No Heart Rate Monitor"
                     tbHeartRate.Visible = False
-                Case -2
-                Case -1
+                Case DATAERROR
+                Case NOSIGNAL
                     tbHeartRate.Visible = True
                     tbHeartRateStatus.Text = "No Heart Rate Signal"
-                Case 0
+                Case UNCODED
                     tbHeartRate.Visible = True
                     tbHeartRateStatus.Text = "Uncoded Transmitter"
                 Case Else
@@ -453,11 +453,11 @@ Public Class MainForm
 
         Dim MyXPVn_Support As New XPVn_Support
 
-        RestartCounter = 12
-        Device = -5
+        RestartCounter = RESTART
+        Device = NotFound
         ' LastDevice starts at -6, unlike Device's -5, so the first SetXPVTEXTFromDevice call is
         ' not skipped by its same-device check.
-        LastDevice = -6
+        LastDevice = DeviceError
         ViewTreadmill(False)
         ViewSamples(False)
         ' This is the full form height before anything is hidden. UpdateTextBoxVisibility sizes
@@ -538,7 +538,7 @@ Public Class MainForm
 
         ShowPacket = ""
         ' Only device codes above 4 get a packet label; lower codes get an empty string.
-        If Dcode > 4 Then
+        If Dcode > XPV6BMS Then
             If Not Packet Then ShowPacket = "Long Packet"
             If Packet Then ShowPacket = "Short Packet"
         End If
@@ -554,13 +554,13 @@ Public Class MainForm
         '----------------------------------------------------------------------------------------
         'Show the bad checksum count if the device is capable(at Psoc level five)
         '----------------------------------------------------------------------------------------
-        If Device >= 5 Then
+        If Device > XPV6BMS Then
             ' Bad checksums are shown for device codes 5 and above, bad packets for 2 and above.
             ' For lower codes the boxes keep their old text.
             tbBadChecksumCount.Text = TotalBadChecksumCount.ToString("#####0")
         End If
 
-        If Device >= 2 Then
+        If Device >= XPV6 Then
             tbBadPacketCount.Text = TotalBadPacketCount.ToString("#####0")
         End If
 
@@ -589,7 +589,7 @@ Public Class MainForm
         If AccessLevel > 0 Then cbLiveUpdate.Enabled = True
         ' -4 is none of the statuses UpdateTachoDisplay handles. The next status read overwrites
         ' it.
-        LastTachoStatus = -4
+        LastTachoStatus = DEVICEUPDATE
         SetDAEnable()
         hsDAChannel.Value = 0
         cbDAChannel.Checked = True
@@ -635,11 +635,11 @@ Public Class MainForm
         If LastDevice = Dcode Then Exit Sub
         LastDevice = Dcode
         ' DeviceFound is set for codes 2 and above and is never cleared here.
-        If Dcode >= 2 Then DeviceFound = True
+        If Dcode >= XPV6 Then DeviceFound = True
         tbDevicId.Text = MyXPVn_Support.GetDeviceName(Dcode)    'Retrieve device identity string
         ModelNumber = MyXPVn_Support.DeviceToModelNumber(Dcode)   ' Set the model number global parameter
         ManufacturerName = MyXPVn_Support.DeviceToManufacturer(Dcode) 'Set the manufacturer
-        If Dcode > -4 Then      ' -4 is passive mode (listen) which means the PC will not drive any data or be in control if there is a device attached.
+        If Dcode > Connected Then      ' -4 is passive mode (listen) which means the PC will not drive any data or be in control if there is a device attached.
             Me.Text = MyXPVn_Support.ShowXPVnStatus(DeviceFound, Dcode, True)
         Else
             Me.Text = MyXPVn_Support.ShowXPVnStatus(DeviceFound, Dcode, False)
@@ -650,14 +650,14 @@ Public Class MainForm
         UpdateTextBoxVisibility(TextBoxVisibility, TreadmillOffset)
         ' This tests the global Device rather than Dcode.
         If Device < 1 Then      ' if there is no device then force the bar display empty
-            DeviceType(-5)
+            DeviceType(NotFound)
         Else
             DeviceType(Dcode)
         End If
         'Enable A/D Configuration Menu             
-        If Dcode > 4 Then ADSettingsToolStripMenuItem.Enabled = True
+        If Dcode > XPV6BMS Then ADSettingsToolStripMenuItem.Enabled = True
 
-        If Dcode > -4 Then   'No device or USB not processed
+        If Dcode > Connected Then   'No device or USB not processed
             'Enable device configuration edit if password set and matched
             If PasswordMatch Then
                 EditToolStripMenuItem.Enabled = True
@@ -708,9 +708,9 @@ Public Class MainForm
 
         ' X3 is passed to CheckedChannelEnables as the Force code and X1 as Disp. X2 above 0 ticks
         ' the D/A box.
-        X3 = MyXPVn_Support.GetResource(0)
-        X1 = MyXPVn_Support.GetResource(1)
-        X2 = MyXPVn_Support.GetResource(2)
+        X3 = MyXPVn_Support.GetResource(FORCECHANNELNUMBER)
+        X1 = MyXPVn_Support.GetResource(DISPLACEMENTCHANNELNUMBER)
+        X2 = MyXPVn_Support.GetResource(DTOACHANNELNUMBER)
         ' Every bar is zeroed, blanked and disabled first. So -5, and any code with no case below,
         ' leaves the channel area empty.
         pbChannel1.Value = 0
@@ -756,35 +756,35 @@ Public Class MainForm
         ' Configure display according to device type
         '------------------------------------------------------------------------------------------------
         Select Case Device
-            Case -5
+            Case NotFound
                 UpdateChannelEnableColours()
-            Case 2          ' BMS Type XPV6+ device
+            Case XPV6
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 ' The XPV6 codes replace the saved channel mask with a fixed one: 15 is CH1 to
                 ' CH4, 3 is CH1 and CH2, 1 is CH1 only. Bit 0 is CH1 and bit 3 is CH4, as the
                 ' tests below read them.
-                XPV6ADChannelFlags = 15
+                XPV6ADChannelFlags = XPCHALL
                 UpdateChannelEnableColours()
                 cbChannelEnable1.Enabled = True
-                If (XPV6ADChannelFlags And &H1) = 1 Then
+                If (XPV6ADChannelFlags And XPCH1) = XPCH1 Then
                     cbChannelEnable1.Checked = True
                 Else
                     cbChannelEnable1.Checked = False
                 End If
                 cbChannelEnable2.Enabled = True
-                If (XPV6ADChannelFlags And &H2) = 2 Then
+                If (XPV6ADChannelFlags And XPCH2) = XPCH2 Then
                     cbChannelEnable2.Checked = True
                 Else
                     cbChannelEnable2.Checked = False
                 End If
                 cbChannelEnable3.Enabled = True
-                If (XPV6ADChannelFlags And &H4) = 4 Then
+                If (XPV6ADChannelFlags And XPCH3) = XPCH3 Then
                     cbChannelEnable3.Checked = True
                 Else
                     cbChannelEnable3.Checked = False
                 End If
                 cbChannelEnable4.Enabled = True
-                If (XPV6ADChannelFlags And &H8) = 8 Then
+                If (XPV6ADChannelFlags And XPCH4) = XPCH4 Then
                     cbChannelEnable4.Checked = True
                 Else
                     cbChannelEnable4.Checked = False
@@ -793,27 +793,27 @@ Public Class MainForm
                 ' The forced mask is saved so the channel handlers start from it.
                 My.Settings.XPV6Channels = XPV6ADChannelFlags
                 My.Settings.Save()
-            Case 3
+            Case XPV6KMS
                 cbChannelEnable1.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
-                XPV6ADChannelFlags = 1
-                If (XPV6ADChannelFlags And &H1) = 1 Then
+                XPV6ADChannelFlags = XPCH1
+                If (XPV6ADChannelFlags And XPCH1) = XPCH1 Then
                     cbChannelEnable1.Checked = True
                 Else
                     cbChannelEnable1.Checked = False
                 End If
-                If (XPV6ADChannelFlags And &H2) = 2 Then
+                If (XPV6ADChannelFlags And XPCH2) = XPCH2 Then
                     cbChannelEnable2.Checked = True
                 Else
                     cbChannelEnable2.Checked = False
                 End If
-                If (XPV6ADChannelFlags And &H4) = 4 Then
+                If (XPV6ADChannelFlags And XPCH3) = XPCH3 Then
                     cbChannelEnable3.Checked = True
                 Else
                     cbChannelEnable3.Checked = False
                 End If
-                If (XPV6ADChannelFlags And &H8) = 8 Then
+                If (XPV6ADChannelFlags And XPCH4) = XPCH4 Then
                     cbChannelEnable4.Checked = True
                 Else
                     cbChannelEnable4.Checked = False
@@ -821,27 +821,27 @@ Public Class MainForm
                 BarChannelEnables()
                 My.Settings.XPV6Channels = XPV6ADChannelFlags
                 My.Settings.Save()
-            Case 4
+            Case XPV6BMS
                 cbChannelEnable1.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
-                XPV6ADChannelFlags = 3
-                If (XPV6ADChannelFlags And &H1) = 1 Then
+                XPV6ADChannelFlags = XPCH1 Or XPCH2
+                If (XPV6ADChannelFlags And XPCH1) = XPCH1 Then
                     cbChannelEnable1.Checked = True
                 Else
                     cbChannelEnable1.Checked = False
                 End If
-                If (XPV6ADChannelFlags And &H2) = 2 Then
+                If (XPV6ADChannelFlags And XPCH2) = XPCH2 Then
                     cbChannelEnable2.Checked = True
                 Else
                     cbChannelEnable2.Checked = False
                 End If
-                If (XPV6ADChannelFlags And &H4) = 4 Then
+                If (XPV6ADChannelFlags And XPCH3) = XPCH3 Then
                     cbChannelEnable3.Checked = True
                 Else
                     cbChannelEnable3.Checked = False
                 End If
-                If (XPV6ADChannelFlags And &H8) = 8 Then
+                If (XPV6ADChannelFlags And XPCH4) = XPCH4 Then
                     cbChannelEnable4.Checked = True
                 Else
                     cbChannelEnable4.Checked = False
@@ -849,56 +849,56 @@ Public Class MainForm
                 BarChannelEnables()
                 My.Settings.XPV6Channels = XPV6ADChannelFlags
                 My.Settings.Save()
-            Case 5      ' BMS type XPV6+ on treadmill
+            Case Force_2_200Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 11
+            Case Force_2_1000Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 15
+            Case Force_2_1000Hz_XPV8
                 ' Only CH5 is ticked for this code; CheckedChannelEnables is not called.
                 cbChannelEnable5.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 6
+            Case Force_3_200Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 12
+            Case Force_3_1000Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 16
+            Case Force_3_1000Hz_XPV8
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 7
+            Case Curve_3_200Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 13
+            Case Curve_3_1000Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 17
+            Case Curve_3_1000Hz_XPV8
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 8 ' MM1 type XPV8 device 
+            Case P400S_200Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 9 ' MM2 type XPV8 device 
+            Case P400S_600Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 10 ' MM3 type XPV8 device 
+            Case P400S_1000Hz
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
-            Case 14 ' USC type XPV8 counter box 
+            Case P400S_1000Hz_XPV8
                 CheckedChannelEnables(X3, X1)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
@@ -932,7 +932,7 @@ Public Class MainForm
         Select Case Force
             Case 1      ' Force XPV6+ channel enable
                 ' Force 1 ticks CH5 for device codes above 4 and CH2 otherwise.
-                If Device > 4 Then
+                If Device > XPV6BMS Then
                     cbChannelEnable5.CheckState = CheckState.Checked
                 Else
                     cbChannelEnable2.CheckState = CheckState.Checked        ' xpv6 non treadmill
@@ -955,7 +955,7 @@ Public Class MainForm
         ' These lines only tick boxes and never clear one. DeviceType clears them all before
         ' calling this.
         If Disp > 0 Then
-            If Device > 4 Then
+            If Device > XPV6BMS Then
                 cbChannelEnable5.CheckState = CheckState.Checked
             Else
                 cbChannelEnable1.CheckState = CheckState.Checked
@@ -1136,7 +1136,7 @@ Public Class MainForm
         If cbChannelEnable1.Checked Then
             ' The 1.5 gain fills the bar at two thirds of Range. With Range 4096, a reading 2000
             ' above zero gives 3000 * 1000 / 4096 = 732. A reading of 2731 reaches about 1000.
-            InputValue = CDbl(Math.Abs(CInt(LocalCh1) - CInt(ZeroValue(1)))) * 1.5
+            InputValue = CDbl(Math.Abs(CInt(LocalCh1) - CInt(ZeroValue(1)))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
@@ -1157,7 +1157,7 @@ Public Class MainForm
         ' Same scaling as channel 1, using BarScale(2) and ZeroValue(2).
         Range = Math.Abs(CInt((65536 / BarScale(2))) - CInt(ZeroValue(2)))
         If cbChannelEnable2.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh2) - CInt(ZeroValue(2)))) * 1.5
+            InputValue = CDbl(Math.Abs(CInt(LocalCh2) - CInt(ZeroValue(2)))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
@@ -1176,7 +1176,7 @@ Public Class MainForm
         ' Same scaling as channel 1, using BarScale(3) and ZeroValue(3).
         Range = Math.Abs(CInt((65536 / BarScale(3))) - CInt(ZeroValue(3)))
         If cbChannelEnable3.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh3) - CInt(ZeroValue(3)))) * 1.5
+            InputValue = CDbl(Math.Abs(CInt(LocalCh3) - CInt(ZeroValue(3)))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
@@ -1195,7 +1195,7 @@ Public Class MainForm
         ' Same scaling as channel 1, using BarScale(4) and ZeroValue(4).
         Range = Math.Abs(CInt((65536 / BarScale(4))) - CInt(ZeroValue(4)))
         If cbChannelEnable4.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh4) - CInt(ZeroValue(4)))) * 1.5
+            InputValue = CDbl(Math.Abs(CInt(LocalCh4) - CInt(ZeroValue(4)))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
@@ -1214,7 +1214,7 @@ Public Class MainForm
         ' Same scaling as channel 1, using BarScale(5) and ZeroValue(5).
         Range = Math.Abs(CInt(65536 / BarScale(5)) - CInt(ZeroValue(5)))
         If cbChannelEnable5.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh5) - CInt(ZeroValue(5)))) * 1.5
+            InputValue = CDbl(Math.Abs(CInt(LocalCh5) - CInt(ZeroValue(5)))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
@@ -1291,19 +1291,19 @@ Public Class MainForm
 
         If Update Then
             ' Codes below 2 always show Blank.
-            If Dcode >= 2 Then
+            If Dcode >= XPV6 Then
                 If Not RunStop Then
                     local = Stopped
                     ' The counter is reloaded so the next run starts with a full Running period.
-                    RunUpdateCounter = 25
+                    RunUpdateCounter = RunDisplayCount
                     RunDisplayBlank = False
                 Else
                     If RunDisplayBlank Then
-                        RunUpdateCounter = 5
+                        RunUpdateCounter = RunBlankCount
                         RunDisplayBlank = False
                         local = Blank
                     Else
-                        RunUpdateCounter = 25
+                        RunUpdateCounter = RunDisplayCount
                         RunDisplayBlank = True
                         local = Running
                     End If
@@ -1336,15 +1336,15 @@ Public Class MainForm
     End Sub
 
     Private Sub GeneralToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralToolStripMenuItem.Click
-        UpdateXPV6Product(2)
+        UpdateXPV6Product(XPV6)
     End Sub
 
     Private Sub BMSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BMSToolStripMenuItem.Click
-        UpdateXPV6Product(4)
+        UpdateXPV6Product(XPV6BMS)
     End Sub
 
     Private Sub KMSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KMSToolStripMenuItem.Click
-        UpdateXPV6Product(3)
+        UpdateXPV6Product(XPV6KMS)
     End Sub
     '****************************************************************************************************
     ' Set the device to be displayed on screen
@@ -1378,33 +1378,33 @@ Public Class MainForm
         cbChannelEnable5.Checked = False
 
         Select Case Dcode
-            Case 2
+            Case XPV6
                 GeneralToolStripMenuItem.Checked = True
                 BMSToolStripMenuItem.Checked = False
                 KMSToolStripMenuItem.Checked = False
                 cbChannelEnable2.Checked = True
                 cbChannelEnable3.Checked = True
                 cbChannelEnable4.Checked = True
-                XPV6ADChannelFlags = 15
+                XPV6ADChannelFlags = XPCHALL
                 LocalCh1 = 0
                 LocalCh2 = 0
                 LocalCh3 = 0
                 LocalCh4 = 0
-            Case 4
+            Case XPV6BMS
                 BMSToolStripMenuItem.Checked = True
                 KMSToolStripMenuItem.Checked = False
                 GeneralToolStripMenuItem.Checked = False
-                XPV6ADChannelFlags = 3
+                XPV6ADChannelFlags = XPCH1 Or XPCH2
                 cbChannelEnable2.Checked = True
                 LocalCh1 = 0
                 LocalCh2 = 0
                 LocalCh3 = 0
                 LocalCh4 = 0
-            Case 3
+            Case XPV6KMS
                 KMSToolStripMenuItem.Checked = True
                 BMSToolStripMenuItem.Checked = False
                 GeneralToolStripMenuItem.Checked = False
-                XPV6ADChannelFlags = 1
+                XPV6ADChannelFlags = XPCH1
                 LocalCh1 = 0
                 LocalCh2 = 0
                 LocalCh3 = 0
@@ -1470,7 +1470,7 @@ Public Class MainForm
         Dim MyXPVn_Support As New XPVn_Support
         If Run_Flag Then StopStreaming(False)
         Close_USB_Port()
-        MyXPVn_Support.XPVn(255, StartingBaudRate)
+        MyXPVn_Support.XPVn(ForceHardwareReset, StartingBaudRate)
     End Sub
 
     Private Sub ShowDeviceInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowDeviceInfo.Click
@@ -1699,7 +1699,7 @@ Public Class MainForm
         '-------------------------------------------------------------------------------------------
         'If the device is a later model then show the bad checksum count box
         '-------------------------------------------------------------------------------------------
-        If Device >= 5 Then
+        If Device > XPV6BMS Then
             ' Codes 5 and above also show the checksum count, 2 to 4 only bad packets, and below 2
             ' neither.
             lBadChecksumCount.Visible = State
@@ -1711,7 +1711,7 @@ Public Class MainForm
             lTestSamplingRate.Text = "Test Sampling Rate, Data Packets, and Checksums:"
         End If
 
-        If (Device >= 2) And (Device <= 4) Then
+        If (Device >= XPV6) And (Device <= XPV6BMS) Then
             tbBadPacketCount.Visible = State
             lBadPackets.Visible = State
             lBadChecksumCount.Visible = False
@@ -1720,7 +1720,7 @@ Public Class MainForm
             lTestSamplingRate.Text = "Test Sampling Rate and Data Packets:"
         End If
 
-        If Device < 2 Then
+        If Device < XPV6 Then
             tbBadPacketCount.Visible = False
             lBadPackets.Visible = False
             lBadChecksumCount.Visible = False
@@ -1758,11 +1758,11 @@ Public Class MainForm
         DeviceMonitorsTreadMill = False
         Select Case DCode
             ' The treadmill codes are 5 to 7, 11 to 13 and 15 to 17.
-            Case 5, 6, 7
+            Case Force_2_200Hz, Force_3_200Hz, Curve_3_200Hz
                 DeviceMonitorsTreadMill = True
-            Case 11, 12, 13
+            Case Force_2_1000Hz, Force_3_1000Hz, Curve_3_1000Hz
                 DeviceMonitorsTreadMill = True
-            Case 15, 16, 17
+            Case Force_2_1000Hz_XPV8, Force_3_1000Hz_XPV8, Curve_3_1000Hz_XPV8
                 DeviceMonitorsTreadMill = True
         End Select
     End Function
@@ -1999,7 +1999,7 @@ Public Class MainForm
     Private Sub ClearZeroValues()
         Dim Cnt As Integer
 
-        For Cnt = 1 To 5 Step 1
+        For Cnt = 1 To Channels Step 1
             ZeroValue(Cnt) = 0
         Next
 
@@ -2031,7 +2031,7 @@ Public Class MainForm
         Dim LocalXPVn_Support As New XPVn_Support
         ' Green needs a D/A resource, the checkbox ticked, and live update. If only live update is
         ' off, the colour is left as it was.
-        If (LocalXPVn_Support.GetResource(2) > 0) And cbDAChannel.Checked Then
+        If (LocalXPVn_Support.GetResource(DTOACHANNELNUMBER) > 0) And cbDAChannel.Checked Then
             If cbLiveUpdate.Checked Then cbDAChannel.ForeColor = Color.ForestGreen
         Else
             cbDAChannel.ForeColor = Color.Peru
@@ -2047,7 +2047,7 @@ Public Class MainForm
         DtoAValue = hsDAChannel.Value
         ' Moving the slider reloads the resend counter. While stopped with a device found, the
         ' value is sent at once; while running, ReadDataStream sends it.
-        DAUpdateCounter = 4
+        DAUpdateCounter = DELAY120
         If DeviceFound AndAlso (Run_Flag = False) Then LocalXPVn_Support.DAoutput(DtoAValue)
     End Sub
     '********************************************************************************************
@@ -2097,7 +2097,7 @@ Public Class MainForm
                 Else
                     ExpectedRate = (LocalXPVn_Support.GetADSamplingRate) \ 5
                 End If
-                If Device = -2 Then ExpectedRate = 100
+                If Device = NotInitialised Then ExpectedRate = 100
                 MeasuredRate = CShort(ADClock)
                 ' The check passes only within one count. With a measured 100, expected 99, 100 or
                 ' 101 pass, and 98 or 102 raise the crystal alert.
@@ -2183,7 +2183,7 @@ Public Class MainForm
         Dim local As Integer = 0           'serial number log index
 
         ' Scans the fixed slots 1 to 4000 and skips empty serials.
-        For cv = 1 To 4000
+        For cv = 1 To SerialArray
             If Not SerialStrings(cv) = "" Then
                 ' The four characters from offset 6 are the number, such as the last four of a
                 ' 10-character serial. The method returns the record index, not the number, and 0
