@@ -112,7 +112,7 @@ Public Class MainForm
         ' BarScale 1 is the full 65536-count range until DeviceToBarScale sets a device scale.
         Dim cnt As Integer
         For cnt = 1 To Channels Step 1
-            BarScale(cnt) = 1
+            BarScale(cnt) = ScaleBy1
         Next
     End Sub
     '**********************************************************************************************************
@@ -1888,102 +1888,102 @@ Public Class MainForm
         ' BarScale divides the 65536-count bar range: 16 gives 4096 counts full scale, 1 the whole
         ' 65536. Codes not listed keep the previous scales.
         Select Case Dcode
-            Case 2
-                BarScale(1) = 16
-                BarScale(2) = 16
-                BarScale(3) = 16
-                BarScale(4) = 16
-                BarScale(5) = 1
-            Case 3
-                BarScale(1) = 16
-                BarScale(2) = 16
-                BarScale(3) = 16
-                BarScale(4) = 16
-                BarScale(5) = 1
-            Case 4
-                BarScale(1) = 16
-                BarScale(2) = 16
-                BarScale(3) = 16
-                BarScale(4) = 16
-                BarScale(5) = 1
-            Case 5
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 6
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 7
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 8
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 16
-            Case 9
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 16
-            Case 10
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 16
-            Case 11
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 12
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 13
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 14
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 16
-            Case 15
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 16
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
-            Case 17
-                BarScale(1) = 1
-                BarScale(2) = 1
-                BarScale(3) = 1
-                BarScale(4) = 1
-                BarScale(5) = 1
+            Case XPV6
+                BarScale(1) = ScaleBy16
+                BarScale(2) = ScaleBy16
+                BarScale(3) = ScaleBy16
+                BarScale(4) = ScaleBy16
+                BarScale(5) = ScaleBy1
+            Case XPV6KMS
+                BarScale(1) = ScaleBy16
+                BarScale(2) = ScaleBy16
+                BarScale(3) = ScaleBy16
+                BarScale(4) = ScaleBy16
+                BarScale(5) = ScaleBy1
+            Case XPV6BMS
+                BarScale(1) = ScaleBy16
+                BarScale(2) = ScaleBy16
+                BarScale(3) = ScaleBy16
+                BarScale(4) = ScaleBy16
+                BarScale(5) = ScaleBy1
+            Case Force_2_200Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case Force_3_200Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case Curve_3_200Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case P400S_200Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy16
+            Case P400S_600Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy16
+            Case P400S_1000Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy16
+            Case Force_2_1000Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case Force_3_1000Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case Curve_3_1000Hz
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case P400S_1000Hz_XPV8
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy16
+            Case Force_2_1000Hz_XPV8
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case Force_3_1000Hz_XPV8
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
+            Case Curve_3_1000Hz_XPV8
+                BarScale(1) = ScaleBy1
+                BarScale(2) = ScaleBy1
+                BarScale(3) = ScaleBy1
+                BarScale(4) = ScaleBy1
+                BarScale(5) = ScaleBy1
         End Select
     End Sub
     '*********************************************************************************************
