@@ -71,7 +71,7 @@ Public Class ADSettings
     ''' event.
     ''' </summary>
     Private Sub AverageUpdate()
-        If trbSamplesMAX1402.Value = 8 Then
+        If trbSamplesMAX1402.Value = S7_400Hz Then
             cbAverageMax1402.Checked = True
             cbAverageMax1402.Text = "Yes"
         Else

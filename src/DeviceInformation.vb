@@ -72,13 +72,13 @@ Public Class DeviceInformation
         Day = Date.Now.Day
 
         Dim ii As Integer
-        UpdateErrorMessage(2) = "Trademark"
-        UpdateErrorMessage(1) = "copyright Year"
-        UpdateErrorMessage(6) = "Date Stamp"
-        UpdateErrorMessage(3) = "Model Number"
-        UpdateErrorMessage(5) = "Serial Number"
-        UpdateErrorMessage(4) = "Version Number"
-        If (Device >= 2) Or (Device = -2) Then
+        UpdateErrorMessage(TrademarkIndex) = "Trademark"
+        UpdateErrorMessage(CopyRightYearIndex) = "copyright Year"
+        UpdateErrorMessage(DateStampIndex) = "Date Stamp"
+        UpdateErrorMessage(ModelNumberIndex) = "Model Number"
+        UpdateErrorMessage(SerialNumberIndex) = "Serial Number"
+        UpdateErrorMessage(VersionNumberIndex) = "Version Number"
+        If (Device >= XPV6) Or (Device = NotInitialised) Then
             Utility.ReviewOptions()
 
             ' Update option code display
@@ -210,14 +210,14 @@ Public Class DeviceInformation
                 If (cbOptionQR.Checked = False) Then
                     If (cbOptionMN.Checked = False) Then
                         cbOptionQR.Text = "200Hz"
-                        Utility.XPV7ParameterInitialisation(8)
+                        Utility.XPV7ParameterInitialisation(S7_400Hz)
                     Else
                         cbOptionQR.Text = "600Hz"
-                        Utility.XPV7ParameterInitialisation(10)
+                        Utility.XPV7ParameterInitialisation(S7_600Hz)
                     End If
                 Else
                     cbOptionQR.Text = "1000Hz"
-                    Utility.XPV7ParameterInitialisation(11)
+                    Utility.XPV7ParameterInitialisation(S7_1000Hz)
                 End If
             Else
                 ' The extended model takes its label from Model(3).
@@ -225,14 +225,14 @@ Public Class DeviceInformation
                 If (cbOptionQR.Checked = False) Then
                     If (cbOptionMN.Checked = False) Then
                         cbOptionQR.Text = "200Hz"
-                        Utility.XPV8ParameterInitialisation(8)
+                        Utility.XPV8ParameterInitialisation(S7_400Hz)
                     Else
                         cbOptionQR.Text = "600Hz"
-                        Utility.XPV8ParameterInitialisation(10)
+                        Utility.XPV8ParameterInitialisation(S7_600Hz)
                     End If
                 Else
                     cbOptionQR.Text = "1000Hz"
-                    Utility.XPV8ParameterInitialisation(11)
+                    Utility.XPV8ParameterInitialisation(S7_1000Hz)
                 End If
 
             End If
@@ -273,7 +273,7 @@ Public Class DeviceInformation
             tbCopyrightMessage.Text = Copyright
             LConfigDate.Text = Calibration_Date
             ' The configuration date shows only for Device codes above 2.
-            If (Device > 2) Then
+            If (Device > XPV6) Then
                 LConfigDate.Visible = True
                 lConfigDateMsg.Visible = True
             Else
@@ -283,7 +283,7 @@ Public Class DeviceInformation
             ' Cleared before IncrementSerialNumber receives it.
             SerialNumberAllocated = False
             If (XPV6Found = False) Then
-                If Device = -2 Then
+                If Device = NotInitialised Then
                     cbbProductName.Visible = True
                     ' The serial is the first 6 characters of NewSerialNumber followed by a
                     ' 4-character sequence built from characters 6–9 of the highest logged serial.
@@ -539,49 +539,49 @@ Public Class DeviceInformation
         OutputModeData = 0
         PCB_Options = Utility.MakeOptionString
         EraseCounter = 0
-        SystemInfoString(1) = Year.ToString
+        SystemInfoString(CopyRightYearIndex) = Year.ToString
         ' Hex$ gives one digit for 0–15, so a "0" is added to keep two characters. For example, 10
         ' becomes "0A".
-        If OutputModeData > 15 Then SystemInfoString(8) = Hex$(OutputModeData) Else SystemInfoString(8) = "0" + Hex$(OutputModeData)
-        If DtoaMode > 15 Then SystemInfoString(9) = Hex$(DtoaMode) Else SystemInfoString(9) = "0" + Hex$(DtoaMode)
+        If OutputModeData > 15 Then SystemInfoString(OutputModeIndex) = Hex$(OutputModeData) Else SystemInfoString(OutputModeIndex) = "0" + Hex$(OutputModeData)
+        If DtoaMode > 15 Then SystemInfoString(DtoaModeIndex) = Hex$(DtoaMode) Else SystemInfoString(DtoaModeIndex) = "0" + Hex$(DtoaMode)
 
         ' Firmware before 2007 takes only the first 8 characters of the option string, so
         ' PCB_Options must hold at least 8.
         If Utility.GetVersion(VersionNumber) < 2007 Then
-            SystemInfoString(7) = PCB_Options.Substring(0, 8)
+            SystemInfoString(OptionsIndex) = PCB_Options.Substring(0, 8)
         Else
-            SystemInfoString(7) = PCB_Options
+            SystemInfoString(OptionsIndex) = PCB_Options
         End If
 
-        If ExtendedMode > 15 Then SystemInfoString(10) = Hex$(ExtendedMode) Else SystemInfoString(10) = "0" + Hex$(ExtendedMode)
+        If ExtendedMode > 15 Then SystemInfoString(ExtendedModeIndex) = Hex$(ExtendedMode) Else SystemInfoString(ExtendedModeIndex) = "0" + Hex$(ExtendedMode)
         ' Firmware 2007 and later also gets a model string. An extended model (option 15) uses
         ' Model(3). A default model uses Model(2) for a platform, or for a treadmill with IJ
-        ' unchecked. A treadmill with IJ checked leaves SystemInfoString(3) as it was.
+        ' unchecked. A treadmill with IJ checked leaves SystemInfoString(ModelNumberIndex) as it was.
         If Utility.GetVersion(VersionNumber) >= 2007 Then
             If Not (OptionList(15)) Then
                 'Default model
                 If OptionList(9) Then
                     If Not (OptionList(10)) Then
                         'Treadmill / 2 system
-                        SystemInfoString(3) = Model(2)
+                        SystemInfoString(ModelNumberIndex) = Model(2)
                     End If
                 Else
                     'Platform
-                    SystemInfoString(3) = Model(2)
+                    SystemInfoString(ModelNumberIndex) = Model(2)
                 End If
             Else
                 'Extended model
-                SystemInfoString(3) = Model(3)
+                SystemInfoString(ModelNumberIndex) = Model(3)
             End If
         End If
 
-        SystemInfoString(5) = tbSerialNumber.Text
-        SystemInfoString(2) = tbManufacturer.Text
-        SystemInfoString(4) = tbVersionNumber.Text
+        SystemInfoString(SerialNumberIndex) = tbSerialNumber.Text
+        SystemInfoString(TrademarkIndex) = tbManufacturer.Text
+        SystemInfoString(VersionNumberIndex) = tbVersionNumber.Text
         ' These flags are set before XPVn is called.
         Info_flag = True
         ReadUpdatedSerialNumber = True
-        Utility.XPVn(61, DeviceBaudRate)
+        Utility.XPVn(UpdateModelNumber, DeviceBaudRate)
         StartProgressBarTimer(3000, False)
         ' The boxes are reloaded from SerialNumber and ModelNumber rather than kept as typed.
         tbSerialNumber.Text = SerialNumber
@@ -629,6 +629,6 @@ Public Class DeviceInformation
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim Utility As New XPVn_Support
-        Utility.XPVn(56, DeviceBaudRate)
+        Utility.XPVn(AllowUnconfigure, DeviceBaudRate)
     End Sub
 End Class

@@ -40,7 +40,7 @@ Public Class frmLoggingWindow
         'Show the text box in text mode
         If cbDataType.Checked = False Then
             'Display the bad packets
-            For i = 1 To 11
+            For i = 1 To LogArray
                 ' A zero entry means an empty slot, and all 11 slots are scanned even after a
                 ' zero.
                 If PublicStorage.BadPackets(i) <> 0 Then
@@ -49,12 +49,12 @@ Public Class frmLoggingWindow
                     ' Devices above 4 show the bad character and the raw packet, 2 to 4 get
                     ' decoded values, and 1 or below show only the sample and word numbers and a
                     ' line break.
-                    If PublicStorage.Device > 4 Then
-                        'XPV8+
+                    If PublicStorage.Device > XPV6BMS Then
+                        'XPV7 and XPV8
                         rtbErrors.Text = rtbErrors.Text & ", Char: " & PublicStorage.BadCharArray(i) & vbCrLf & PublicStorage.PacketData(i) & vbCrLf
                     End If
-                    If PublicStorage.Device >= 2 And PublicStorage.Device <= 4 Then
-                        'XPV7 to XPV9 so decode the packets
+                    If PublicStorage.Device >= XPV6 And PublicStorage.Device <= XPV6BMS Then
+                        'XPV6+ so decode the packets
                         rtbErrors.Text = rtbErrors.Text & vbCrLf & VTData.ShowTransmittedData(PublicStorage.PacketData(i)) & vbCrLf
                     End If
                     If PublicStorage.Device <= 1 Then rtbErrors.Text = rtbErrors.Text & vbCrLf
@@ -62,7 +62,7 @@ Public Class frmLoggingWindow
 
             Next
             'Display the bad checksums
-            For i = 1 To 11
+            For i = 1 To LogArray
                 ' Hex prints checksums in upper case with no leading zeros.
                 If PublicStorage.BadSample(i) <> 0 Then
                     'Display a receive on the transmitter
@@ -75,16 +75,16 @@ Public Class frmLoggingWindow
             If PublicStorage.BadPackets(1) = 0 And PublicStorage.BadSample(1) = 0 Then rtbErrors.Text = rtbErrors.Text & PublicStorage.PacketData(11) & vbCrLf
         Else 'Display the data  in text mode as a decimal nuber
             'Display the bad packets
-            For i = 1 To 11
+            For i = 1 To LogArray
                 If PublicStorage.BadPackets(i) <> 0 Then
                     'Display a bad packet
                     rtbErrors.Text = rtbErrors.Text & "Bad Packet at sample: " & PublicStorage.BadPackets(i).ToString("#####0") & ", at word #: " & PublicStorage.BadWordNumber(i).ToString("#####0")
-                    If PublicStorage.Device > 4 Then
-                        'XPV8+
+                    If PublicStorage.Device > XPV6BMS Then
+                        'XPV7 and XPV8
                         rtbErrors.Text = rtbErrors.Text & ", Char: " & PublicStorage.BadCharArray(i) & vbCrLf & PublicStorage.PacketData(i) & vbCrLf
                     End If
-                    If PublicStorage.Device >= 2 And PublicStorage.Device <= 4 Then
-                        'XPV7 to XPV9 so decode the packets
+                    If PublicStorage.Device >= XPV6 And PublicStorage.Device <= XPV6BMS Then
+                        'XPV6+ so decode the packets
                         j = PublicStorage.PacketData(i)
                         rtbErrors.Text = rtbErrors.Text & vbCrLf
                         ' A channel is read only while more than two characters remain, so an
@@ -114,7 +114,7 @@ Public Class frmLoggingWindow
 
             Next
             'Display the bad checksums
-            For i = 1 To 11
+            For i = 1 To LogArray
                 If PublicStorage.BadSample(i) <> 0 Then
                     'Display a receive on the transmitter
                     rtbErrors.Text = rtbErrors.Text & "Bad Checksum at sample: " & PublicStorage.BadSample(i).ToString("#####0") & ", Received: " & Hex(PublicStorage.RecvdChecksum(i)) & _

@@ -125,16 +125,16 @@ Public Class lDispCh
 
         ' Each channel is one bit: #1=1, #2=2, #3=4, #4=8. For example, #1 and #3 together give 5.
         If cbChannel1.Checked Then
-            LocalChannels += 1
+            LocalChannels += XPCH1
         End If
         If cbChannel2.Checked Then
-            LocalChannels += 2
+            LocalChannels += XPCH2
         End If
         If cbChannel3.Checked Then
-            LocalChannels += 4
+            LocalChannels += XPCH3
         End If
         If cbChannel4.Checked Then
-            LocalChannels += 8
+            LocalChannels += XPCH4
         End If
 
         'Take the incoming channels from user and set the valid flags.
@@ -145,7 +145,7 @@ Public Class lDispCh
         If (TempData And &HF0) = 0 Then
             ' The &HCD command is sent only when the upper four bits of the returned flags are
             ' clear.
-            PictureBoxManipulator.XPVn(&HCD, TempData)
+            PictureBoxManipulator.XPVn(XPADControlBits, TempData)
         End If
 
     End Sub
@@ -186,8 +186,8 @@ Public Class lDispCh
         End While
 
         ' The label and the output both use only the part of the block after the &HDD character.
-        TempBlock = PictureBoxManipulator.StringAfterChar(DataBlock, Chr(&HDD))
-        lblLength.Text = Convert.ToString(PictureBoxManipulator.StringAfterChar(DataBlock, Chr(&HDD)).Length)
+        TempBlock = PictureBoxManipulator.StringAfterChar(DataBlock, Chr(XPADCDataHeader))
+        lblLength.Text = Convert.ToString(PictureBoxManipulator.StringAfterChar(DataBlock, Chr(XPADCDataHeader)).Length)
         tbDataOutput.Text = PictureBoxManipulator.ShowTransmittedData(TempBlock)
 
 
