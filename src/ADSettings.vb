@@ -3,7 +3,7 @@ Public Class ADSettings
         ' Each stored value must lie within its track bar's range: offset 1 to 16, gain 1 to 8,
         ' sample rate 1 to 11. Assigning a Value outside that range throws, so a bad stored
         ' setting stops the form from loading.
-        Dim atemp As New XPVn_Support
+        Dim MyXPVn_Support As New XPVn_Support
 
 
         'Offset
@@ -15,11 +15,11 @@ Public Class ADSettings
 
         ' Setting Value in code does not raise Scroll, so each text box is filled here by hand.
         ' The same holds wherever a locked channel is copied.
-        tbOffsetMax1402Ch1.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch1.Value)
-        tbOffsetMax1402Ch2.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch2.Value)
-        tbOffsetMax1402Ch3.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch3.Value)
-        tbOffsetMax1402Ch4.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch4.Value)
-        tbOffsetMax1402Ch5.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch5.Value)
+        tbOffsetMax1402Ch1.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch1.Value)
+        tbOffsetMax1402Ch2.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch2.Value)
+        tbOffsetMax1402Ch3.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch3.Value)
+        tbOffsetMax1402Ch4.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch4.Value)
+        tbOffsetMax1402Ch5.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch5.Value)
 
 
         'Gain
@@ -29,16 +29,16 @@ Public Class ADSettings
         trbGainMax1402Ch4.Value = Atod_Gain(4)
         trbGainMax1402Ch5.Value = Atod_Gain(5)
 
-        tbGainMax1402Ch1.Text = atemp.GainToXPVn(trbGainMax1402Ch1.Value)
-        tbGainMax1402Ch2.Text = atemp.GainToXPVn(trbGainMax1402Ch2.Value)
-        tbGainMax1402Ch3.Text = atemp.GainToXPVn(trbGainMax1402Ch3.Value)
-        tbGainMax1402Ch4.Text = atemp.GainToXPVn(trbGainMax1402Ch4.Value)
-        tbGainMax1402Ch5.Text = atemp.GainToXPVn(trbGainMax1402Ch5.Value)
+        tbGainMax1402Ch1.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch1.Value)
+        tbGainMax1402Ch2.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch2.Value)
+        tbGainMax1402Ch3.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch3.Value)
+        tbGainMax1402Ch4.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch4.Value)
+        tbGainMax1402Ch5.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch5.Value)
 
 
         'Sample
         trbSamplesMAX1402.Value = Atod_Sample_Rate(1)
-        tbSamplesMAX1402.Text = atemp.Sample_to_XPV7(trbSamplesMAX1402.Value)
+        tbSamplesMAX1402.Text = MyXPVn_Support.Sample_to_XPV7(trbSamplesMAX1402.Value)
         AverageUpdate()
 
         ' ControlBox is off, so users at level 3 or below can only leave through Cancel, and
@@ -54,8 +54,8 @@ Public Class ADSettings
 
     'A/D Converter
     Private Sub trbSamplesMAX1402_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbSamplesMAX1402.Scroll
-        Dim atemp As New XPVn_Support
-        tbSamplesMAX1402.Text = atemp.Sample_to_XPV7(trbSamplesMAX1402.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbSamplesMAX1402.Text = MyXPVn_Support.Sample_to_XPV7(trbSamplesMAX1402.Value)
         AverageUpdate()
     End Sub
 
@@ -83,48 +83,48 @@ Public Class ADSettings
 
     'Gain
     Private Sub trbGainMax1402Ch1_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbGainMax1402Ch1.Scroll
-        Dim atemp As New XPVn_Support
-        tbGainMax1402Ch1.Text = atemp.GainToXPVn(trbGainMax1402Ch1.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbGainMax1402Ch1.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch1.Value)
 
         ' While locked, channel 1 copies its value to channels 2 to 4. Channel 5 follows only when
         ' its track bar is disabled; when the option test leaves it enabled, it keeps its own
         ' value.
         If cbLockMAX1402GainSettings.Checked Then
             trbGainMax1402Ch2.Value = trbGainMax1402Ch1.Value
-            tbGainMax1402Ch2.Text = atemp.GainToXPVn(trbGainMax1402Ch2.Value)
+            tbGainMax1402Ch2.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch2.Value)
 
             trbGainMax1402Ch3.Value = trbGainMax1402Ch1.Value
-            tbGainMax1402Ch3.Text = atemp.GainToXPVn(trbGainMax1402Ch3.Value)
+            tbGainMax1402Ch3.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch3.Value)
 
             trbGainMax1402Ch4.Value = trbGainMax1402Ch1.Value
-            tbGainMax1402Ch4.Text = atemp.GainToXPVn(trbGainMax1402Ch4.Value)
+            tbGainMax1402Ch4.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch4.Value)
 
             If trbGainMax1402Ch5.Enabled = False Then
                 trbGainMax1402Ch5.Value = trbGainMax1402Ch1.Value
-                tbGainMax1402Ch5.Text = atemp.GainToXPVn(trbGainMax1402Ch5.Value)
+                tbGainMax1402Ch5.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch5.Value)
             End If
         End If
 
     End Sub
 
     Private Sub trbGainMax1402Ch2_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbGainMax1402Ch2.Scroll
-        Dim atemp As New XPVn_Support
-        tbGainMax1402Ch2.Text = atemp.GainToXPVn(trbGainMax1402Ch2.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbGainMax1402Ch2.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch2.Value)
     End Sub
 
     Private Sub trbGainMax1402Ch3_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbGainMax1402Ch3.Scroll
-        Dim atemp As New XPVn_Support
-        tbGainMax1402Ch3.Text = atemp.GainToXPVn(trbGainMax1402Ch3.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbGainMax1402Ch3.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch3.Value)
     End Sub
 
     Private Sub trbGainMax1402Ch4_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbGainMax1402Ch4.Scroll
-        Dim atemp As New XPVn_Support
-        tbGainMax1402Ch4.Text = atemp.GainToXPVn(trbGainMax1402Ch4.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbGainMax1402Ch4.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch4.Value)
     End Sub
 
     Private Sub trbGainMax1402Ch5_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbGainMax1402Ch5.Scroll
-        Dim atemp As New XPVn_Support
-        tbGainMax1402Ch5.Text = atemp.GainToXPVn(trbGainMax1402Ch5.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbGainMax1402Ch5.Text = MyXPVn_Support.GainToXPVn(trbGainMax1402Ch5.Value)
     End Sub
 
 
@@ -230,44 +230,44 @@ Public Class ADSettings
 
 
     Private Sub trbOffsetMax1402Ch1_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbOffsetMax1402Ch1.Scroll
-        Dim atemp As New XPVn_Support
-        tbOffsetMax1402Ch1.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch1.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbOffsetMax1402Ch1.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch1.Value)
 
         ' Same lock rule as gain channel 1, including the channel 5 exception.
         If cbLockMAX1402OffsetSettings.Checked Then
             trbOffsetMax1402Ch2.Value = trbOffsetMax1402Ch1.Value
-            tbOffsetMax1402Ch2.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch2.Value)
+            tbOffsetMax1402Ch2.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch2.Value)
 
             trbOffsetMax1402Ch3.Value = trbOffsetMax1402Ch1.Value
-            tbOffsetMax1402Ch3.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch3.Value)
+            tbOffsetMax1402Ch3.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch3.Value)
 
             trbOffsetMax1402Ch4.Value = trbOffsetMax1402Ch1.Value
-            tbOffsetMax1402Ch4.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch4.Value)
+            tbOffsetMax1402Ch4.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch4.Value)
 
             If trbOffsetMax1402Ch5.Enabled = False Then
                 trbOffsetMax1402Ch5.Value = trbOffsetMax1402Ch1.Value
-                tbOffsetMax1402Ch5.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch5.Value)
+                tbOffsetMax1402Ch5.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch5.Value)
             End If
         End If
     End Sub
 
     Private Sub trbOffsetMax1402Ch2_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbOffsetMax1402Ch2.Scroll
-        Dim atemp As New XPVn_Support
-        tbOffsetMax1402Ch2.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch2.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbOffsetMax1402Ch2.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch2.Value)
     End Sub
 
     Private Sub trbOffsetMax1402Ch3_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbOffsetMax1402Ch3.Scroll
-        Dim atemp As New XPVn_Support
-        tbOffsetMax1402Ch3.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch3.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbOffsetMax1402Ch3.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch3.Value)
     End Sub
 
     Private Sub trbOffsetMax1402Ch4_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbOffsetMax1402Ch4.Scroll
-        Dim atemp As New XPVn_Support
-        tbOffsetMax1402Ch4.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch4.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbOffsetMax1402Ch4.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch4.Value)
     End Sub
 
     Private Sub trbOffsetMax1402Ch5_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles trbOffsetMax1402Ch5.Scroll
-        Dim atemp As New XPVn_Support
-        tbOffsetMax1402Ch5.Text = atemp.OffsetToXPV7(trbOffsetMax1402Ch5.Value)
+        Dim MyXPVn_Support As New XPVn_Support
+        tbOffsetMax1402Ch5.Text = MyXPVn_Support.OffsetToXPV7(trbOffsetMax1402Ch5.Value)
     End Sub
 End Class

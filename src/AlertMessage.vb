@@ -1,14 +1,13 @@
-Imports System
 Public Class AlertMessage
 
 
     Private Sub AlertMessage_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim data As New XPVn_Support
+        Dim MyXPVn_Support As New XPVn_Support
         ' StartPosition is Manual in the designer, so the dialog is placed here at a fixed offset
         ' from the main form.
         Me.Left = MainForm.Left + 100
         Me.Top = MainForm.Top + 200
-        Me.Text = data.GetDeviceName(Device) & " -- S/N: " & data.GetSerialNumber(False)
+        Me.Text = MyXPVn_Support.GetDeviceName(Device) & " -- S/N: " & MyXPVn_Support.GetSerialNumber(False)
 
         System.Media.SystemSounds.Exclamation.Play()
         lAlertMessage.Text = MessageAlert

@@ -6,11 +6,11 @@ Public Class CrystalAlert
 
 
     Private Sub CrystalAlert_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim vData As New XPVn_Support
+        Dim MyXPVn_Support As New XPVn_Support
         ' StartPosition is Manual, so the dialog is placed at a fixed offset from the main form.
         Me.Left = MainForm.Left + 110
         Me.Top = MainForm.Top + 220
-        Me.Text = vData.GetDeviceName(Device) & " -- S/N: " & vData.GetSerialNumber(False)
+        Me.Text = MyXPVn_Support.GetDeviceName(Device) & " -- S/N: " & MyXPVn_Support.GetSerialNumber(False)
 
         System.Media.SystemSounds.Exclamation.Play()
         lAlertMessage.Text = MessageAlert

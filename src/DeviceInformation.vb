@@ -370,9 +370,9 @@ Public Class DeviceInformation
 
 
     Private Sub cbOption01_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOption01.CheckedChanged
-        Dim utility As New XPVn_support
+        Dim Utility As New XPVn_Support
         OptionList(1) = cbOption01.Checked
-        lCode01.Text = utility.SetOption(1, OptionList(1))
+        lCode01.Text = Utility.SetOption(1, OptionList(1))
         InformationUpdate()
     End Sub
     Private Sub cbOption23_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbOption23.CheckedChanged
@@ -461,7 +461,7 @@ Public Class DeviceInformation
     End Sub
 
     Private Sub bCanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCanel.Click
-        Dim Utility As New XPVn_support
+        Dim Utility As New XPVn_Support
         SerialNumberAllocated = False
         CopyrightYear = LastCopyrightYear
         Copyright = LastCopyright
@@ -474,7 +474,7 @@ Public Class DeviceInformation
         ProcessProductName(cbbProductName.Text)
     End Sub
     Private Sub ProcessProductName(ByVal Name As String)
-        Dim Utility As New XPVn_support
+        Dim Utility As New XPVn_Support
         ' This entry leaves the device, fields and options unchanged.
         If (Name = "Use Existing Serial Number") Then
             Exit Sub

@@ -12,7 +12,7 @@ Class SerialNumberDatabase
     End Sub
 
     Private Sub btnSearch_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSearch.Click
-        Dim ISO As New XPVn_Support
+        Dim MyXPVn_Support As New XPVn_Support
         Dim index As Integer
         Dim FoundIndex As Integer = 0
 
@@ -31,7 +31,7 @@ Class SerialNumberDatabase
             tbModelString.Text = PublicStorage.ModelStrings(FoundIndex)
             tbVersionString.Text = PublicStorage.VersionStrings(FoundIndex)
             tbDateString.Text = PublicStorage.DateStrings(FoundIndex)
-            tbProduct.Text = ISO.DeviceToProduct(PublicStorage.DeviceStrings(FoundIndex))
+            tbProduct.Text = MyXPVn_Support.DeviceToProduct(PublicStorage.DeviceStrings(FoundIndex))
         Else
             tbFullSerialString.Text = " Serial Number Not Found!"
             tbModelString.Text = ""

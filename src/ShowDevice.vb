@@ -1,10 +1,10 @@
 Public Class ShowDevice
 
     Private Sub ShowDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim iso As New XPVn_Support
+        Dim MyXPVn_Support As New XPVn_Support
         ' At load the box still holds its "Select a Product" text, so the code shown is for that
         ' text. Str puts a leading space before non-negative numbers.
-        lDeviceNumber.Text = Str(iso.GetProductCode(cbbProduct.Text))
+        lDeviceNumber.Text = Str(MyXPVn_Support.GetProductCode(cbbProduct.Text))
     End Sub
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
@@ -12,8 +12,8 @@ Public Class ShowDevice
     End Sub
 
     Private Sub cbbProduct_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbbProduct.SelectedIndexChanged
-        Dim iso As New XPVn_Support
-        lDeviceNumber.Text = Str(iso.GetProductCode(cbbProduct.Text))
+        Dim MyXPVn_Support As New XPVn_Support
+        lDeviceNumber.Text = Str(MyXPVn_Support.GetProductCode(cbbProduct.Text))
     End Sub
 
 

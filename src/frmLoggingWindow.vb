@@ -31,7 +31,7 @@ Public Class frmLoggingWindow
     End Sub
 
     Private Sub FormUpdate()
-        Dim VTData As New XPVn_Support
+        Dim MyXPVn_Support As New XPVn_Support
         Dim i As Integer
         Dim j As String
         ' The text is rebuilt from scratch each time, so toggling the check box does not append a
@@ -55,7 +55,7 @@ Public Class frmLoggingWindow
                     End If
                     If PublicStorage.Device >= XPV6 And PublicStorage.Device <= XPV6BMS Then
                         'XPV6+ so decode the packets
-                        rtbErrors.Text = rtbErrors.Text & vbCrLf & VTData.ShowTransmittedData(PublicStorage.PacketData(i)) & vbCrLf
+                        rtbErrors.Text = rtbErrors.Text & vbCrLf & MyXPVn_Support.ShowTransmittedData(PublicStorage.PacketData(i)) & vbCrLf
                     End If
                     If PublicStorage.Device <= 1 Then rtbErrors.Text = rtbErrors.Text & vbCrLf
                 End If

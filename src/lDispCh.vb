@@ -21,36 +21,36 @@ Public Class lDispCh
 
     Private Sub bBuzzerAuto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuzzerAuto.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
         ' The scroll value counts tenths of a second, so 25 sends 2.5.
-        PictureBoxManipulator.SetBuzzerDuration(Convert.ToSingle(hsBuzzerDuration.Value) / 10)
+        MyXPVn_Support.SetBuzzerDuration(Convert.ToSingle(hsBuzzerDuration.Value) / 10)
 
     End Sub
 
     Private Sub bBuzzerOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuzzerOn.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
-        PictureBoxManipulator.SetBuzzerState(True)
+        Dim MyXPVn_Support As New XPVn_Support()
+        MyXPVn_Support.SetBuzzerState(True)
 
     End Sub
 
     Private Sub bBuzzerOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bBuzzerOff.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
-        PictureBoxManipulator.SetBuzzerState(False)
+        Dim MyXPVn_Support As New XPVn_Support()
+        MyXPVn_Support.SetBuzzerState(False)
 
     End Sub
 
     Private Sub bButtonBeep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bButtonBeep.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
-        PictureBoxManipulator.SetBuzzerOnAutoOff()
+        Dim MyXPVn_Support As New XPVn_Support()
+        MyXPVn_Support.SetBuzzerOnAutoOff()
 
     End Sub
 
     Private Sub fXPV6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
         If hsBuzzerDuration.Value < 10 Then
             lBuzzerDuration.Text = "0" & Trim(Str(Convert.ToSingle(hsBuzzerDuration.Value) / 10)) & "S"
@@ -69,43 +69,43 @@ Public Class lDispCh
 
     Private Sub bGetSwAndTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bGetSwAndTime.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
-        PictureBoxManipulator.RequestSwAndTime()
+        MyXPVn_Support.RequestSwAndTime()
 
     End Sub
 
     Private Sub bStartTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bStartTimer.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
-        PictureBoxManipulator.StartTimer()
+        MyXPVn_Support.StartTimer()
 
     End Sub
 
     Private Sub bStopTimer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bStopTimer.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
-        PictureBoxManipulator.StopTimer()
+        MyXPVn_Support.StopTimer()
 
     End Sub
 
     Private Sub bSamplePeriod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bSamplePeriod.Click
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
-        PictureBoxManipulator.SetSamplePeriod(hsSamplePeriod.Value)
+        MyXPVn_Support.SetSamplePeriod(hsSamplePeriod.Value)
 
 
     End Sub
 
     Private Sub hsSamplePeriod_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles hsSamplePeriod.Scroll
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
         lSamplePeriod.Text = Str(Convert.ToSingle(hsSamplePeriod.Value)) & "mS"
 
-        Dim FreqAsPeriod As Integer = PictureBoxManipulator.DataClamp(Convert.ToInt32(hsSamplePeriod.Value), 1, 255)
+        Dim FreqAsPeriod As Integer = MyXPVn_Support.DataClamp(Convert.ToInt32(hsSamplePeriod.Value), 1, 255)
         ' The clamp keeps the divisor between 1 and 255, so this never divides by zero. Integer
         ' division truncates: 3 mS gives 333 samples per second, and 255 mS gives 3.
         Dim Frequency As Integer = 1000 \ FreqAsPeriod
@@ -118,7 +118,7 @@ Public Class lDispCh
 
     Private Sub btnSetChannels_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetChannels.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
         ' Reset before summing so that channels from a previous click do not carry over.
         LocalChannels = 0
@@ -138,14 +138,14 @@ Public Class lDispCh
         End If
 
         'Take the incoming channels from user and set the valid flags.
-        TempData = PictureBoxManipulator.SetADChannelFlags(LocalChannels)
+        TempData = MyXPVn_Support.SetADChannelFlags(LocalChannels)
 
         'Determine if no channels selected. If so, stop A/D operation,
         'otherwise update the A/D configuration.
         If (TempData And &HF0) = 0 Then
             ' The &HCD command is sent only when the upper four bits of the returned flags are
             ' clear.
-            PictureBoxManipulator.XPVn(XPADControlBits, TempData)
+            MyXPVn_Support.XPVn(XPADControlBits, TempData)
         End If
 
     End Sub
@@ -159,7 +159,7 @@ Public Class lDispCh
 
     Private Sub btnProcessData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProcessData.Click
 
-        Dim PictureBoxManipulator As New XPVn_Support()
+        Dim MyXPVn_Support As New XPVn_Support()
 
         'If empty error.
         If tbBinaryInput.Text = "" Then
@@ -171,11 +171,11 @@ Public Class lDispCh
         ' Each pass takes one comma-separated value as a character code and shortens the input
         ' box. The box is empty when the loop ends.
         While tbBinaryInput.Text.Length <> 0
-            TempBlock = PictureBoxManipulator.StringToChar(tbBinaryInput.Text, ",")
+            TempBlock = MyXPVn_Support.StringToChar(tbBinaryInput.Text, ",")
 
-            If PictureBoxManipulator.StringAfterChar(tbBinaryInput.Text, ",").Length <> 0 Then
+            If MyXPVn_Support.StringAfterChar(tbBinaryInput.Text, ",").Length <> 0 Then
                 DataBlock += Chr(CInt(Val(TempBlock)))
-                tbBinaryInput.Text = PictureBoxManipulator.StringAfterChar(tbBinaryInput.Text, ",")
+                tbBinaryInput.Text = MyXPVn_Support.StringAfterChar(tbBinaryInput.Text, ",")
             Else
                 ' No value follows a comma here, so the whole remaining text is converted. Val stops
                 ' at a trailing comma and reads an empty or non-numeric value as 0.
@@ -186,9 +186,9 @@ Public Class lDispCh
         End While
 
         ' The label and the output both use only the part of the block after the &HDD character.
-        TempBlock = PictureBoxManipulator.StringAfterChar(DataBlock, Chr(XPADCDataHeader))
-        lblLength.Text = Convert.ToString(PictureBoxManipulator.StringAfterChar(DataBlock, Chr(XPADCDataHeader)).Length)
-        tbDataOutput.Text = PictureBoxManipulator.ShowTransmittedData(TempBlock)
+        TempBlock = MyXPVn_Support.StringAfterChar(DataBlock, Chr(XPADCDataHeader))
+        lblLength.Text = Convert.ToString(MyXPVn_Support.StringAfterChar(DataBlock, Chr(XPADCDataHeader)).Length)
+        tbDataOutput.Text = MyXPVn_Support.ShowTransmittedData(TempBlock)
 
 
     End Sub
