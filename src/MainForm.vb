@@ -703,14 +703,14 @@ Public Class MainForm
     Public Sub DeviceType(ByVal Device As Integer)
         ' The Device parameter hides the global Device inside this method. CheckedChannelEnables
         ' still reads the global one, which can differ from the code given here.
-        Dim X1, X2, X3 As Integer
+        Dim DisplacementCount, DtoACount, ForceCount As Integer
         Dim MyXPVn_Support As New XPVn_Support
 
-        ' X3 is passed to CheckedChannelEnables as the Force code and X1 as Disp. X2 above 0 ticks
-        ' the D/A box.
-        X3 = MyXPVn_Support.GetResource(FORCECHANNELNUMBER)
-        X1 = MyXPVn_Support.GetResource(DISPLACEMENTCHANNELNUMBER)
-        X2 = MyXPVn_Support.GetResource(DTOACHANNELNUMBER)
+        ' ForceCount is passed to CheckedChannelEnables as the Force code and DisplacementCount
+        ' as Disp. A DtoACount above 0 ticks the D/A box.
+        ForceCount = MyXPVn_Support.GetResource(FORCECHANNELNUMBER)
+        DisplacementCount = MyXPVn_Support.GetResource(DISPLACEMENTCHANNELNUMBER)
+        DtoACount = MyXPVn_Support.GetResource(DTOACHANNELNUMBER)
         ' Every bar is zeroed, blanked and disabled first. So -5, and any code with no case below,
         ' leaves the channel area empty.
         pbChannel1.Value = 0
@@ -749,7 +749,7 @@ Public Class MainForm
         cbChannelEnable4.CheckState = CheckState.Unchecked
         cbChannelEnable5.CheckState = CheckState.Unchecked
         cbDAChannel.CheckState = CheckState.Unchecked
-        If X2 > 0 Then cbDAChannel.CheckState = CheckState.Checked
+        If DtoACount > 0 Then cbDAChannel.CheckState = CheckState.Checked
         UpdateChannelEnableColours()
 
         '------------------------------------------------------------------------------------------------
@@ -759,7 +759,7 @@ Public Class MainForm
             Case NotFound
                 UpdateChannelEnableColours()
             Case XPV6
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 ' The XPV6 codes replace the saved channel mask with a fixed one: 15 is CH1 to
                 ' CH4, 3 is CH1 and CH2, 1 is CH1 only. Bit 0 is CH1 and bit 3 is CH4, as the
                 ' tests below read them.
@@ -796,7 +796,7 @@ Public Class MainForm
             Case XPV6KMS
                 cbChannelEnable1.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 XPV6ADChannelFlags = XPCH1
                 If (XPV6ADChannelFlags And XPCH1) = XPCH1 Then
                     cbChannelEnable1.Checked = True
@@ -824,7 +824,7 @@ Public Class MainForm
             Case XPV6BMS
                 cbChannelEnable1.CheckState = CheckState.Checked
                 UpdateChannelEnableColours()
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 XPV6ADChannelFlags = XPCH1 Or XPCH2
                 If (XPV6ADChannelFlags And XPCH1) = XPCH1 Then
                     cbChannelEnable1.Checked = True
@@ -850,11 +850,11 @@ Public Class MainForm
                 My.Settings.XPV6Channels = XPV6ADChannelFlags
                 My.Settings.Save()
             Case Force_2_200Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Force_2_1000Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Force_2_1000Hz_XPV8
@@ -863,43 +863,43 @@ Public Class MainForm
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Force_3_200Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Force_3_1000Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Force_3_1000Hz_XPV8
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Curve_3_200Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Curve_3_1000Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case Curve_3_1000Hz_XPV8
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case P400S_200Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case P400S_600Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case P400S_1000Hz
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
             Case P400S_1000Hz_XPV8
-                CheckedChannelEnables(X3, X1)           ' read default channel enable settings
+                CheckedChannelEnables(ForceCount, DisplacementCount)           ' read default channel enable settings
                 UpdateChannelEnableColours()
                 BarChannelEnables()
         End Select
@@ -1275,7 +1275,7 @@ Public Class MainForm
         ' Unless an update is due, the last label is returned unchanged. Only a forced call
         ' changes it at once.
         Dim Update As Boolean = False
-        Dim local As String = LastUpdate
+        Dim RunLabel As String = LastUpdate
 
         ' While running, the label blinks. Running is held for 26 calls (counter 25 down past 0)
         ' and Blank for 6 (counter 5). At the 30 ms read period that is about 0.8 s on and 0.2 s
@@ -1293,7 +1293,7 @@ Public Class MainForm
             ' Codes below 2 always show Blank.
             If Dcode >= XPV6 Then
                 If Not RunStop Then
-                    local = Stopped
+                    RunLabel = Stopped
                     ' The counter is reloaded so the next run starts with a full Running period.
                     RunUpdateCounter = RunDisplayCount
                     RunDisplayBlank = False
@@ -1301,19 +1301,19 @@ Public Class MainForm
                     If RunDisplayBlank Then
                         RunUpdateCounter = RunBlankCount
                         RunDisplayBlank = False
-                        local = Blank
+                        RunLabel = Blank
                     Else
                         RunUpdateCounter = RunDisplayCount
                         RunDisplayBlank = True
-                        local = Running
+                        RunLabel = Running
                     End If
                 End If
             Else
-                local = Blank
+                RunLabel = Blank
             End If
-            LastUpdate = local
+            LastUpdate = RunLabel
         End If
-        ShowRunning = local
+        ShowRunning = RunLabel
 
     End Function
     '****************************************************************************************************
@@ -2115,7 +2115,7 @@ Public Class MainForm
     ' Read the serial number file from disk
     '*****************************************************************************************************
     Public Function ReadSerialNumberLogFile(ByRef LocalIndex As Integer) As Boolean
-        Dim local As String              'used to process the input data
+        Dim CsvLine As String              'used to process the input data
         Dim MyXPVn_Support As New XPVn_Support
 
         ' Returns True whenever the file exists, even if no line was usable. LocalIndex comes back
@@ -2127,38 +2127,38 @@ Public Class MainForm
         If File.Exists(SERIALNUMBERLOGFILE) Then
             Dim reader As New StreamReader(SERIALNUMBERLOGFILE)
             Do While reader.Peek <> -1          'until the serial number database is empty
-                local = reader.ReadLine      'get the line of csv data
+                CsvLine = reader.ReadLine      'get the line of csv data
                 ' Lines of 2 characters or fewer are skipped and not counted.
-                If local.Length > 2 Then
+                If CsvLine.Length > 2 Then
                     ' Fields are comma-separated: serial, version, model, date, device. Each
                     ' length test is on the rest of the line, not on the field. The device field
                     ' takes whatever remains, commas included.
-                    If local.Length > 10 Then
-                        SerialStrings(LocalIndex) = MyXPVn_Support.StringToChar(local, ",")
+                    If CsvLine.Length > 10 Then
+                        SerialStrings(LocalIndex) = MyXPVn_Support.StringToChar(CsvLine, ",")
                     Else
                         SerialStrings(LocalIndex) = ""
                     End If
-                    local = MyXPVn_Support.StringAfterChar(local, ",")
-                    If local.Length > 6 Then
-                        VersionStrings(LocalIndex) = MyXPVn_Support.StringToChar(local, ",")
+                    CsvLine = MyXPVn_Support.StringAfterChar(CsvLine, ",")
+                    If CsvLine.Length > 6 Then
+                        VersionStrings(LocalIndex) = MyXPVn_Support.StringToChar(CsvLine, ",")
                     Else
                         VersionStrings(LocalIndex) = ""
                     End If
-                    local = MyXPVn_Support.StringAfterChar(local, ",")
-                    If local.Length > 4 Then
-                        ModelStrings(LocalIndex) = MyXPVn_Support.StringToChar(local, ",")
+                    CsvLine = MyXPVn_Support.StringAfterChar(CsvLine, ",")
+                    If CsvLine.Length > 4 Then
+                        ModelStrings(LocalIndex) = MyXPVn_Support.StringToChar(CsvLine, ",")
                     Else
                         ModelStrings(LocalIndex) = ""
                     End If
-                    local = MyXPVn_Support.StringAfterChar(local, ",")
-                    If local.Length > 9 Then
-                        DateStrings(LocalIndex) = MyXPVn_Support.StringToChar(local, ",")
+                    CsvLine = MyXPVn_Support.StringAfterChar(CsvLine, ",")
+                    If CsvLine.Length > 9 Then
+                        DateStrings(LocalIndex) = MyXPVn_Support.StringToChar(CsvLine, ",")
                     Else
                         DateStrings(LocalIndex) = ""
                     End If
-                    local = MyXPVn_Support.StringAfterChar(local, ",")
-                    If local.Length > 0 Then
-                        DeviceStrings(LocalIndex) = local   'last item on csv line
+                    CsvLine = MyXPVn_Support.StringAfterChar(CsvLine, ",")
+                    If CsvLine.Length > 0 Then
+                        DeviceStrings(LocalIndex) = CsvLine   'last item on csv line
                     Else
                         DeviceStrings(LocalIndex) = ""
                     End If
@@ -2180,7 +2180,7 @@ Public Class MainForm
 
         Dim sn As String
         Dim current As Integer = 1, cv As Integer
-        Dim local As Integer = 0           'serial number log index
+        Dim HighestIndex As Integer = 0           'serial number log index
 
         ' Scans the fixed slots 1 to 4000 and skips empty serials.
         For cv = 1 To SerialArray
@@ -2190,12 +2190,12 @@ Public Class MainForm
                 ' when no serial is above 1.
                 sn = SerialStrings(cv).Substring(6, 4)
                 If Convert.ToInt32(sn) > current Then
-                    local = cv      'store the index of the highest serial number
+                    HighestIndex = cv      'store the index of the highest serial number
                     current = Convert.ToInt32(sn)
                 End If
             End If
         Next
-        GetHighestSerialNumber = local
+        GetHighestSerialNumber = HighestIndex
     End Function
 
     '*****************************************************************************************************

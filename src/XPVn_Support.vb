@@ -1115,7 +1115,7 @@ Public Class XPVn_Support
     ''' <remarks></remarks>
     Public Sub ParseOnFly(ByVal Dcode As Integer, ByVal EnableDisplay As Boolean, ByVal AutoStop As Boolean, ByVal PacketSize As Boolean, ByRef FlowStoppedStatus As Integer)
 
-        Dim Q As Integer
+        Dim PacketStatus As Integer
 
         If Dcode > XPV6BMS Then
             'XPV7 } XPV8
@@ -1144,11 +1144,11 @@ Public Class XPVn_Support
                     ' to 10 ring used for bad-packet history.
                     ReadBlock = StringAfterChar(ReadBlock, "#") : PacketData(11) = StringAfterChar(ReadBlock, "#")
                     'Long packet when PacketSize is False, short packet otherwise
-                    If Not PacketSize Then Q = ProcessLongPacket() Else Q = ProcessShortPacket()
+                    If Not PacketSize Then PacketStatus = ProcessLongPacket() Else PacketStatus = ProcessShortPacket()
                     ' FlowStoppedStatus always holds the result of the last packet parsed in this
                     ' call, not a summary of the whole call.
-                    FlowStoppedStatus = Q
-                    Select Case Q
+                    FlowStoppedStatus = PacketStatus
+                    Select Case PacketStatus
                         Case GoodData
                             BadChecksumCount = 0
                             ' Only a sample that passed its checksum is copied aside.
@@ -1230,9 +1230,9 @@ Public Class XPVn_Support
 
                 ' If no further 0xDD has arrived after this packet, StringToChar returns an empty
                 ' string. The packet then fails the exact-length test and is counted as bad (3).
-                Q = ProcessXPV6PlusPacket(XPV6BlockLength)
-                FlowStoppedStatus = Q
-                Select Case Q
+                PacketStatus = ProcessXPV6PlusPacket(XPV6BlockLength)
+                FlowStoppedStatus = PacketStatus
+                Select Case PacketStatus
                     Case GoodData
                         BadChecksumCount = 0
                         SaveGoodSample(CurIndex) : ReadUpdate = ReadUpdate + 1
@@ -1308,16 +1308,16 @@ Public Class XPVn_Support
     ''' <summary>
     ''' Clamp data to be within the range of MinData to MaxData
     ''' </summary>
-    ''' <param name="InputlData"></param>
+    ''' <param name="InputData"></param>
     ''' <param name="MinData"></param>
     ''' <param name="MaxData"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function DataClamp(ByVal InputlData As Integer, ByVal MinData As Integer, ByVal MaxData As Integer) As Integer
-        DataClamp = InputlData
+    Public Function DataClamp(ByVal InputData As Integer, ByVal MinData As Integer, ByVal MaxData As Integer) As Integer
+        DataClamp = InputData
         ' When MinData exceeds MaxData, MinData wins because it is tested last.
-        If InputlData > MaxData Then DataClamp = MaxData
-        If InputlData < MinData Then DataClamp = MinData
+        If InputData > MaxData Then DataClamp = MaxData
+        If InputData < MinData Then DataClamp = MinData
 
     End Function
 
@@ -1593,24 +1593,24 @@ Public Class XPVn_Support
     ''' </returns>
     ''' <remarks></remarks>
     Private Function ProcessXPV6PlusPacket(ByVal BlockLength As Integer) As Integer
-        Dim Gcheck As Boolean = False
+        Dim OutOfRange As Boolean = False
         BadWord = 0 : ProcessXPV6PlusPacket = BadPacket
 
         ' Ensure string is the right length
         If StringToChar(ReadBlock, Chr(XPADCDataHeader)).Length = BlockLength Then
 
-            Gcheck = False
-            Channel1(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(0, 1), ReadBlock.Substring(1, 1), Gcheck)
-            If Gcheck Then Exit Function
-            Gcheck = False
-            Channel2(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(2, 1), ReadBlock.Substring(3, 1), Gcheck)
-            If Gcheck Then Exit Function
-            Gcheck = False
-            Channel3(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(4, 1), ReadBlock.Substring(5, 1), Gcheck)
-            If Gcheck Then Exit Function
-            Gcheck = False
-            Channel4(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(6, 1), ReadBlock.Substring(7, 1), Gcheck)
-            If Gcheck Then Exit Function
+            OutOfRange = False
+            Channel1(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(0, 1), ReadBlock.Substring(1, 1), OutOfRange)
+            If OutOfRange Then Exit Function
+            OutOfRange = False
+            Channel2(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(2, 1), ReadBlock.Substring(3, 1), OutOfRange)
+            If OutOfRange Then Exit Function
+            OutOfRange = False
+            Channel3(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(4, 1), ReadBlock.Substring(5, 1), OutOfRange)
+            If OutOfRange Then Exit Function
+            OutOfRange = False
+            Channel4(CurIndex) = ConvertXPV6Data(ReadBlock.Substring(6, 1), ReadBlock.Substring(7, 1), OutOfRange)
+            If OutOfRange Then Exit Function
             ProcessXPV6PlusPacket = GoodData 'data processed
 
         End If
@@ -1623,15 +1623,15 @@ Public Class XPVn_Support
     ''' </summary>
     Public Function ConvertXPV6Data(ByVal HighByte As String, ByVal LowByte As String, ByRef Status As Boolean) As UInt32
         'Convert the XPV6 data by adding on bytes from the command block together.
-        Dim Longvar As Long = Asc(HighByte) * 256 + Asc(LowByte)
+        Dim DataWord As Long = Asc(HighByte) * 256 + Asc(LowByte)
 
         ' ----------------------------------------- Test to see if value is more than 4095 ------------------------------------------
-        If Longvar > 4095 Or Longvar < 0 Then
+        If DataWord > 4095 Or DataWord < 0 Then
             Status = True
         Else
             Status = False
         End If
-        ConvertXPV6Data = CUInt(Longvar And 4095)
+        ConvertXPV6Data = CUInt(DataWord And 4095)
 
     End Function
 

@@ -33,7 +33,7 @@ Public Class frmLoggingWindow
     Private Sub FormUpdate()
         Dim MyXPVn_Support As New XPVn_Support
         Dim i As Integer
-        Dim j As String
+        Dim Packet As String
         ' The text is rebuilt from scratch each time, so toggling the check box does not append a
         ' second copy.
         rtbErrors.Text = ""
@@ -85,27 +85,27 @@ Public Class frmLoggingWindow
                     End If
                     If PublicStorage.Device >= XPV6 And PublicStorage.Device <= XPV6BMS Then
                         'XPV6+ so decode the packets
-                        j = PublicStorage.PacketData(i)
+                        Packet = PublicStorage.PacketData(i)
                         rtbErrors.Text = rtbErrors.Text & vbCrLf
                         ' A channel is read only while more than two characters remain, so an
                         ' 8-character packet shows channels 1 to 3 and a 9-character packet shows
                         ' all four.
-                        If j.Length > 2 Then
-                            rtbErrors.Text = rtbErrors.Text & "Ch #1 = " & Convert.ToString(GetChannelData(j.Substring(0, 1), j.Substring(1, 1))) & ", "
+                        If Packet.Length > 2 Then
+                            rtbErrors.Text = rtbErrors.Text & "Ch #1 = " & Convert.ToString(GetChannelData(Packet.Substring(0, 1), Packet.Substring(1, 1))) & ", "
                             ' Drops the pair just decoded so the next check starts at the
                             ' following channel.
-                            j = j.Substring(2)
+                            Packet = Packet.Substring(2)
                         End If
-                        If j.Length > 2 Then
-                            rtbErrors.Text = rtbErrors.Text & "Ch #2 = " & Convert.ToString(GetChannelData(j.Substring(0, 1), j.Substring(1, 1))) & ", "
-                            j = j.Substring(2)
+                        If Packet.Length > 2 Then
+                            rtbErrors.Text = rtbErrors.Text & "Ch #2 = " & Convert.ToString(GetChannelData(Packet.Substring(0, 1), Packet.Substring(1, 1))) & ", "
+                            Packet = Packet.Substring(2)
                         End If
-                        If j.Length > 2 Then
-                            rtbErrors.Text = rtbErrors.Text & "Ch #3 = " & Convert.ToString(GetChannelData(j.Substring(0, 1), j.Substring(1, 1))) & ", "
-                            j = j.Substring(2)
+                        If Packet.Length > 2 Then
+                            rtbErrors.Text = rtbErrors.Text & "Ch #3 = " & Convert.ToString(GetChannelData(Packet.Substring(0, 1), Packet.Substring(1, 1))) & ", "
+                            Packet = Packet.Substring(2)
                         End If
-                        If j.Length > 2 Then
-                            rtbErrors.Text = rtbErrors.Text & "Ch #4 = " & Convert.ToString(GetChannelData(j.Substring(0, 1), j.Substring(1, 1))) & ", "
+                        If Packet.Length > 2 Then
+                            rtbErrors.Text = rtbErrors.Text & "Ch #4 = " & Convert.ToString(GetChannelData(Packet.Substring(0, 1), Packet.Substring(1, 1))) & ", "
                         End If
                         rtbErrors.Text = rtbErrors.Text & vbCrLf
                     End If
