@@ -1332,7 +1332,7 @@ Public Class MainForm
     End Sub
 
     Private Sub XPV6ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles XPV6ToolStripMenuItem.Click
-        lDispCh.Show()
+        fXPV6.Show()
     End Sub
 
     Private Sub GeneralToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralToolStripMenuItem.Click

@@ -114,12 +114,12 @@ Public Class JobTests
 
     <Test>
     Public Sub XPV6PanelDrivesTheUnit()
-        Dim Panel As lDispCh = Nothing
+        Dim Panel As fXPV6 = Nothing
         Dim Printed As String = UnitOutput(Sub()
                                                Connect("xpv6.txt", 90)
                                                Access(2)
                                                Form.XPV6ToolStripMenuItem.PerformClick()
-                                               Panel = WindowsApplication1.My.MyProject.Forms.lDispCh
+                                               Panel = WindowsApplication1.My.MyProject.Forms.fXPV6
                                                For Each Button As Button In {Panel.bBuzzerOn, Panel.bBuzzerOff, Panel.bButtonBeep, Panel.bBuzzerAuto, Panel.bStartTimer, Panel.bStopTimer, Panel.bSamplePeriod, Panel.bGetSwAndTime}
                                                    Button.PerformClick()
                                                    Pump(0.3)

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Serial Number Log window; only its designer part adds controls.
 ''' </summary>
-Public Class Form5
+Public Class SerialNumberLog
 
 End Class

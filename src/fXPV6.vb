@@ -1,4 +1,4 @@
-Public Class lDispCh
+Public Class fXPV6
 
     Dim LocalDuration As Integer = 0
     Dim LocalChannels As Integer = 0

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class Form5
+Partial Class SerialNumberLog
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -32,13 +32,13 @@ Partial Class Form5
         Me.TextBox1.Size = New System.Drawing.Size(100, 20)
         Me.TextBox1.TabIndex = 0
         '
-        'Form5
+        'SerialNumberLog
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(445, 178)
         Me.Controls.Add(Me.TextBox1)
-        Me.Name = "Form5"
+        Me.Name = "SerialNumberLog"
         Me.Text = "Serial Number Log"
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class lDispCh
+Partial Class fXPV6
     Inherits System.Windows.Forms.Form
 
     'Form overrides dispose to clean up the component list.
@@ -326,7 +326,7 @@ Partial Class lDispCh
         Me.lblLength.TabIndex = 46
         Me.lblLength.Text = "0"
         '
-        'lDispCh
+        'fXPV6
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -362,7 +362,7 @@ Partial Class lDispCh
         Me.Controls.Add(Me.bBuzzerOn)
         Me.Controls.Add(Me.bBuzzerAuto)
         Me.Controls.Add(Me.hsBuzzerDuration)
-        Me.Name = "lDispCh"
+        Me.Name = "fXPV6"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "XPV6+ "
         Me.ResumeLayout(False)
