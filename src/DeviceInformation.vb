@@ -9,7 +9,7 @@ Public Class DeviceInformation
 
     Private Sub DeviceInformation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Utility As New XPVn_Support
-        Me.Text = "Device Information -- " + Utility.GetDeviceName((Device))
+        Me.Text = "Device Information -- " + Utility.GetDeviceName(Device)
         cbbProductName.Text = "Select A Product"
         ' Cancel restores Device from this value after a product pick has changed it.
         LastDevice = Device ' store the current device
@@ -65,13 +65,11 @@ Public Class DeviceInformation
         Dim Month As Integer
         Dim Year As Integer
         Dim Utility As New XPVn_Support
-        Dim TempString As String
 
         Year = Date.Now.Year
         Month = Date.Now.Month
         Day = Date.Now.Day
 
-        Dim ii As Integer
         UpdateErrorMessage(TrademarkIndex) = "Trademark"
         UpdateErrorMessage(CopyRightYearIndex) = "copyright Year"
         UpdateErrorMessage(DateStampIndex) = "Date Stamp"
@@ -352,7 +350,6 @@ Public Class DeviceInformation
     End Sub
 
     Private Sub tbSerialNumber_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbSerialNumber.TextChanged
-        Dim Utility As New XPVn_Support
         ' "TEST" is the text the designer puts in these boxes. Skipping it stops that text from
         ' being stored as the serial or version and from setting the flag.
         If Trim(tbSerialNumber.Text) <> "TEST" Then
@@ -461,7 +458,6 @@ Public Class DeviceInformation
     End Sub
 
     Private Sub bCanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCanel.Click
-        Dim Utility As New XPVn_Support
         SerialNumberAllocated = False
         CopyrightYear = LastCopyrightYear
         Copyright = LastCopyright
@@ -528,13 +524,9 @@ Public Class DeviceInformation
     End Sub
 
     Private Sub bOkay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bOkay.Click
-        Dim Day As Integer
-        Dim Month As Integer
         Dim Year As Integer
         Dim Utility As New XPVn_Support
         Year = Date.Now.Year
-        Month = Date.Now.Month
-        Day = Date.Now.Day
         lWriteErrorMessage.Visible = False
         OutputModeData = 0
         PCB_Options = Utility.MakeOptionString

@@ -332,7 +332,6 @@ Public Class MainForm
     ' Update the channel displays
     '**********************************************************************************************************
     Public Sub UpdateDisplay()
-        Dim MyXPVn_Support As New XPVn_Support
         ' UpdateChannels is raised after each parse in ReadDataStream and cleared at the end, so
         ' each parse redraws the channels at most once.
         If UpdateChannels Then
@@ -1132,18 +1131,18 @@ Public Class MainForm
 
         ' This is the full-scale bar range in counts, measured from the zero. With BarScale 16 and
         ' no zero it is 65536 / 16 = 4096. With BarScale 1 it is 65536.
-        Range = Math.Abs(CInt((65536 / BarScale(1))) - CInt(ZeroValue(1)))
+        Range = Math.Abs(CInt(65536 / BarScale(1)) - CInt(ZeroValue(1)))
         If cbChannelEnable1.Checked Then
             ' The 1.5 gain fills the bar at two thirds of Range. With Range 4096, a reading 2000
             ' above zero gives 3000 * 1000 / 4096 = 732. A reading of 2731 reaches about 1000.
-            InputValue = CDbl(Math.Abs(CInt(LocalCh1) - CInt(ZeroValue(1)))) * BarGraphAdjustment
+            InputValue = Math.Abs(CInt(LocalCh1) - CInt(ZeroValue(1))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
 
         ' The 0 and 1000 limits match the bars' designer Maximum of 1000. A ProgressBar Value
         ' outside Minimum..Maximum would throw.
-        pbChannel1.Value = MyXPVn_Support.DataClamp(CInt(((InputValue * 1000) / Range)), 0, 1000)
+        pbChannel1.Value = MyXPVn_Support.DataClamp(CInt(InputValue * 1000 / Range), 0, 1000)
         cbChannelEnable1.ForeColor = GetColour(Channel1(CurIndex), cbChannelEnable1.Checked And cbLiveUpdate.Checked, XPV6Found)
     End Sub
     '****************************************************************************************************
@@ -1155,14 +1154,14 @@ Public Class MainForm
         Dim MyXPVn_Support As New XPVn_Support
 
         ' Same scaling as channel 1, using BarScale(2) and ZeroValue(2).
-        Range = Math.Abs(CInt((65536 / BarScale(2))) - CInt(ZeroValue(2)))
+        Range = Math.Abs(CInt(65536 / BarScale(2)) - CInt(ZeroValue(2)))
         If cbChannelEnable2.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh2) - CInt(ZeroValue(2)))) * BarGraphAdjustment
+            InputValue = Math.Abs(CInt(LocalCh2) - CInt(ZeroValue(2))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
 
-        pbChannel2.Value = MyXPVn_Support.DataClamp(CInt(((InputValue * 1000) / Range)), 0, 1000)
+        pbChannel2.Value = MyXPVn_Support.DataClamp(CInt(InputValue * 1000 / Range), 0, 1000)
         cbChannelEnable2.ForeColor = GetColour(Channel2(CurIndex), cbChannelEnable2.Checked And cbLiveUpdate.Checked, XPV6Found)
     End Sub
     '****************************************************************************************************
@@ -1174,14 +1173,14 @@ Public Class MainForm
         Dim MyXPVn_Support As New XPVn_Support
 
         ' Same scaling as channel 1, using BarScale(3) and ZeroValue(3).
-        Range = Math.Abs(CInt((65536 / BarScale(3))) - CInt(ZeroValue(3)))
+        Range = Math.Abs(CInt(65536 / BarScale(3)) - CInt(ZeroValue(3)))
         If cbChannelEnable3.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh3) - CInt(ZeroValue(3)))) * BarGraphAdjustment
+            InputValue = Math.Abs(CInt(LocalCh3) - CInt(ZeroValue(3))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
 
-        pbChannel3.Value = MyXPVn_Support.DataClamp(CInt(((InputValue * 1000) / Range)), 0, 1000)
+        pbChannel3.Value = MyXPVn_Support.DataClamp(CInt(InputValue * 1000 / Range), 0, 1000)
         cbChannelEnable3.ForeColor = GetColour(Channel3(CurIndex), cbChannelEnable3.Checked And cbLiveUpdate.Checked, XPV6Found)
     End Sub
     '****************************************************************************************************
@@ -1193,14 +1192,14 @@ Public Class MainForm
         Dim MyXPVn_Support As New XPVn_Support
 
         ' Same scaling as channel 1, using BarScale(4) and ZeroValue(4).
-        Range = Math.Abs(CInt((65536 / BarScale(4))) - CInt(ZeroValue(4)))
+        Range = Math.Abs(CInt(65536 / BarScale(4)) - CInt(ZeroValue(4)))
         If cbChannelEnable4.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh4) - CInt(ZeroValue(4)))) * BarGraphAdjustment
+            InputValue = Math.Abs(CInt(LocalCh4) - CInt(ZeroValue(4))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
 
-        pbChannel4.Value = MyXPVn_Support.DataClamp(CInt(((InputValue * 1000) / Range)), 0, 1000)
+        pbChannel4.Value = MyXPVn_Support.DataClamp(CInt(InputValue * 1000 / Range), 0, 1000)
         cbChannelEnable4.ForeColor = GetColour(Channel4(CurIndex), cbChannelEnable4.Checked And cbLiveUpdate.Checked, XPV6Found)
     End Sub
     '****************************************************************************************************
@@ -1214,13 +1213,13 @@ Public Class MainForm
         ' Same scaling as channel 1, using BarScale(5) and ZeroValue(5).
         Range = Math.Abs(CInt(65536 / BarScale(5)) - CInt(ZeroValue(5)))
         If cbChannelEnable5.Checked Then
-            InputValue = CDbl(Math.Abs(CInt(LocalCh5) - CInt(ZeroValue(5)))) * BarGraphAdjustment
+            InputValue = Math.Abs(CInt(LocalCh5) - CInt(ZeroValue(5))) * BarGraphAdjustment
         Else
             InputValue = 0
         End If
 
 
-        pbChannel5.Value = MyXPVn_Support.DataClamp(CInt(((InputValue * 1000) / Range)), 0, 1000)
+        pbChannel5.Value = MyXPVn_Support.DataClamp(CInt(InputValue * 1000 / Range), 0, 1000)
         cbChannelEnable5.ForeColor = GetColour(Channel5(CurIndex), cbChannelEnable5.Checked And cbLiveUpdate.Checked, XPV6Found)
     End Sub
     '****************************************************************************************************
@@ -1517,15 +1516,15 @@ Public Class MainForm
     Private Sub TextBoxChecks(ByVal TextBoxCode As Integer)
 
         ShowDeviceInfo.Checked = False
-        If (TextBoxCode And &H1) = (&H1) Then
+        If (TextBoxCode And &H1) = &H1 Then
             ShowDeviceInfo.Checked = True
         End If
         ShowADSettings.Checked = False
-        If (TextBoxCode And &H2) = (&H2) Then
+        If (TextBoxCode And &H2) = &H2 Then
             ShowADSettings.Checked = True
         End If
         ShowTxData.Checked = False
-        If (TextBoxCode And &H4) = (&H4) Then
+        If (TextBoxCode And &H4) = &H4 Then
             ShowTxData.Checked = True
         End If
     End Sub
@@ -1662,7 +1661,6 @@ Public Class MainForm
     '****************************************************************************************************
     Public Function SampleRateTestVisibility(ByVal ProductCode As Integer, ByVal Update As Boolean) As Integer
 
-        Dim MyXPVn_Support As New XPVn_Support
         SampleRateTestVisibility = 0
 
         ' Returns the extra form height: 59 for the treadmill rows under live update, 89 for the
@@ -2069,7 +2067,6 @@ Public Class MainForm
     'Show the security warning
     '********************************************************************************************
     Private Sub SecurityWarningCheck()
-        Dim LocalXPVn_Support As New XPVn_Support
         ' Only levels above 1 get the firmware warning. OptionList(6) False means the firmware is
         ' not secure.
         If AccessLevel > 1 Then
@@ -2093,9 +2090,9 @@ Public Class MainForm
                 ' by 5, using integer division: a rate of 1000 gives 100 or 200. Device -2 always
                 ' expects 100.
                 If Atod_Average(0) = 1 Then
-                    ExpectedRate = (LocalXPVn_Support.GetADSamplingRate) \ 10
+                    ExpectedRate = LocalXPVn_Support.GetADSamplingRate \ 10
                 Else
-                    ExpectedRate = (LocalXPVn_Support.GetADSamplingRate) \ 5
+                    ExpectedRate = LocalXPVn_Support.GetADSamplingRate \ 5
                 End If
                 If Device = NotInitialised Then ExpectedRate = 100
                 MeasuredRate = CShort(ADClock)
@@ -2204,7 +2201,6 @@ Public Class MainForm
     Public Sub WriteSerialNumberLogFile(ByVal MaxIndex As Integer)
         Dim LocalIndex As Integer = 1
         Dim writer As StreamWriter
-        Dim MyXPVn_Support As New XPVn_Support
         ' The file is deleted and rewritten with records 1 to MaxIndex, in the five-field order
         ' the reader expects.
         If File.Exists(SERIALNUMBERLOGFILE) Then

@@ -65,7 +65,7 @@ Public Class XPVn_Support
     Public Function SetADChannelFlags(ByVal EnableFlags As Integer) As Integer
         ' Only bits 0 to 3 are kept, so 1Fh becomes 15. The function returns 240 when no XPV6 is
         ' open.
-        EnableFlags = CByte(EnableFlags And 15)
+        EnableFlags = EnableFlags And XPADControlBitsMask
         SetADChannelFlags = 240 : If Not IsXPV6Function() Then Exit Function
         SetADChannelFlags = EnableFlags : XPV6ADChannelFlags = EnableFlags
     End Function
@@ -1663,9 +1663,6 @@ Public Class XPVn_Support
     Public Sub ServiceUSBReadDelay()
         'The routine that manages the USBReadDataFromXPVn state machine.
 
-        Dim Year, Month, Day As Integer
-        Year = Now.Year : Month = Now.Month : Day = Now.Day
-
         ' USB_Read_Delay is a one-shot timer. Each state that wants a follow-up re-arms it through
         ' XPVn or WaitFor_mS, and a state that does neither ends the sequence.
         MainForm.USB_Read_Delay.Enabled = False
@@ -1683,7 +1680,7 @@ Public Class XPVn_Support
             Case ReadBackInfo
                 ' StringToChar returns an empty string when no comma is present, so a reply
                 ' without a comma after its first field is ignored.
-                InfoStatus = StringToChar((Trim(ReadBlock)), (","))
+                InfoStatus = StringToChar(Trim(ReadBlock), ",")
 
                 If Trim(InfoStatus) <> "" Then
 
@@ -1693,7 +1690,7 @@ Public Class XPVn_Support
 
             Case ReadBackUpdate
                 'Check to see if the settings are the same
-                InfoStatus = StringToChar((Trim(ReadBlock)), (","))
+                InfoStatus = StringToChar(Trim(ReadBlock), ",")
                 MainForm.tbSystemInformation.Text = ReadBlock
 
                 If Trim(InfoStatus) <> "" Then
@@ -1737,7 +1734,7 @@ Public Class XPVn_Support
                 If DeviceBaudRate = B1Mbps Or DeviceBaudRate = B500kbps Then
                     '" InfoStatus received = string {"????-??-??", "????????", "FACTORY", "TAMPERED", "EMPTY"}
 
-                    InfoStatus = StringToChar((Trim(ReadBlock)), (","))
+                    InfoStatus = StringToChar(Trim(ReadBlock), ",")
                     If Trim(InfoStatus) <> "" Then
                         ExecutingInitialisation = True
                         If Not NewSystemInformation Then SystemInformationString = ReadBlock : NewSystemInformation = True
@@ -1812,7 +1809,7 @@ Public Class XPVn_Support
 
             Case IsXPVnAwake 'Test for the awake flag. Do not set new configuration until XPV7 responds
                 'correctly.
-                If StringToChar((Trim(ReadBlock)), (",")) <> "XPV7 AWAKE" Then
+                If StringToChar(Trim(ReadBlock), ",") <> "XPV7 AWAKE" Then
                     AutoCheckOfXPV7 = False
                 Else
                     AutoCheckOfXPV7 = True
@@ -2954,7 +2951,6 @@ Public Class XPVn_Support
         Dim YearVal, MonthVal As Integer
         YearVal = Date.Now.Year : MonthVal = Date.Now.Month
 
-        Dim j As Boolean
         XPVnInformation = False 'Start off by assuming it has not been setup
         XPVnNotConfigured = False : If Trim(EEPROMStatus) = "EMPTY" Then XPVnNotConfigured = True
         PreProg = False : If Trim(EEPROMStatus) = "FACTORY" Then PreProg = True
@@ -3006,19 +3002,19 @@ Public Class XPVn_Support
             NewSerialNumber = ""
             If ReadUpdatedSerialNumber Then  'Is there a new serial number to write to the device
                 If ReadBlock.Length < 1 Then Exit Function
-                SerialNumber = StringToChar((Trim(ReadBlock)), (","))
+                SerialNumber = StringToChar(Trim(ReadBlock), ",")
 
             Else 'No new serial number found
                 If Trim(EEPROMStatus) = "EMPTY" Then
                     ' Build a serial number from the current year and month
-                    SerialNumber = (YearVal.ToString)
+                    SerialNumber = YearVal.ToString
                     If ReadBlock.Length < 1 Then Exit Function
 
                     ' For an EMPTY device the serial is YYYY, then a two-digit month, then
                     ' LastSerialNumber. The month is the current month when it is later than
                     ' characters 5 and 6 of the device's own serial field, for example 07 over 05;
                     ' otherwise the device's month is kept.
-                    If MonthVal > CInt(StringToChar(Trim(ReadBlock), (",")).Substring(4, 2)) Then
+                    If MonthVal > CInt(StringToChar(Trim(ReadBlock), ",").Substring(4, 2)) Then
                         If MonthVal < 10 Then
                             SerialNumber = SerialNumber & "0" & MonthVal.ToString
                         Else
@@ -3026,7 +3022,7 @@ Public Class XPVn_Support
                         End If
                     Else
                         If ReadBlock.Length < 1 Then Exit Function
-                        SerialNumber = Trim(SerialNumber) & StringToChar((Trim(ReadBlock)), (",")).Substring(4, 2)
+                        SerialNumber = Trim(SerialNumber) & StringToChar(Trim(ReadBlock), ",").Substring(4, 2)
                     End If
                     SerialNumber = Trim(SerialNumber) & LastSerialNumber
                     NewSerialNumber = SerialNumber
@@ -3106,7 +3102,6 @@ Public Class XPVn_Support
                 ' By SetOption's encoding, "QSU" adds options 14, 15 and 16 as off, and "C" forces
                 ' option 7 off.
                 If PCB_Options.Length = 13 Then PCB_Options = Trim(PCB_Options) & "QSU" : PCB_Options = PCB_Options.Substring(0, 6) & "C" & PCB_Options.Substring(7)
-                If PCB_Options.Length > 16 Then j = GetOption(16)
                 If PreProg Or IllegalWrite Then GotXPVnSystemInfo = True 'for the purposes of dynamic updating.
                 ' True requires at least eight option characters. A shorter string leaves the
                 ' device treated as unparsed, and state 10 then restarts.
@@ -3314,10 +3309,10 @@ Public Class XPVn_Support
         '{if bit 1 set then add 2 }
         '{if bit 2 set then add 2 }
         '{if bit 3 set then add 2 }
-        GetADbytesFromFlags = 0 : If ((Flags) And XPCH1) = XPCH1 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
-        If ((Flags) And XPCH2) = XPCH2 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
-        If ((Flags) And XPCH3) = XPCH3 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
-        If ((Flags) And XPCH4) = XPCH4 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        GetADbytesFromFlags = 0 : If (Flags And XPCH1) = XPCH1 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        If (Flags And XPCH2) = XPCH2 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        If (Flags And XPCH3) = XPCH3 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
+        If (Flags And XPCH4) = XPCH4 Then GetADbytesFromFlags = GetADbytesFromFlags + OneChannel
 
     End Function
 

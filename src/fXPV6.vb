@@ -1,6 +1,5 @@
 Public Class fXPV6
 
-    Dim LocalDuration As Integer = 0
     Dim LocalChannels As Integer = 0
     Dim TempData As Integer
     Dim DataBlock As String = ""
@@ -49,8 +48,6 @@ Public Class fXPV6
     End Sub
 
     Private Sub fXPV6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
-        Dim MyXPVn_Support As New XPVn_Support()
 
         If hsBuzzerDuration.Value < 10 Then
             lBuzzerDuration.Text = "0" & Trim(Str(Convert.ToSingle(hsBuzzerDuration.Value) / 10)) & "S"
@@ -105,7 +102,7 @@ Public Class fXPV6
 
         lSamplePeriod.Text = Str(Convert.ToSingle(hsSamplePeriod.Value)) & "mS"
 
-        Dim FreqAsPeriod As Integer = MyXPVn_Support.DataClamp(Convert.ToInt32(hsSamplePeriod.Value), 1, 255)
+        Dim FreqAsPeriod As Integer = MyXPVn_Support.DataClamp(hsSamplePeriod.Value, 1, 255)
         ' The clamp keeps the divisor between 1 and 255, so this never divides by zero. Integer
         ' division truncates: 3 mS gives 333 samples per second, and 255 mS gives 3.
         Dim Frequency As Integer = 1000 \ FreqAsPeriod
