@@ -87,7 +87,7 @@ Partial Class DeviceInformation
         Me.Label3 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.bCanel = New System.Windows.Forms.Button()
+        Me.bCancel = New System.Windows.Forms.Button()
         Me.cbbProductName = New System.Windows.Forms.ComboBox()
         Me.bOkay = New System.Windows.Forms.Button()
         Me.lConfigDateMsg = New System.Windows.Forms.Label()
@@ -786,14 +786,14 @@ Partial Class DeviceInformation
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "Powered:"
         '
-        'bCanel
+        'bCancel
         '
-        Me.bCanel.Location = New System.Drawing.Point(370, 505)
-        Me.bCanel.Name = "bCanel"
-        Me.bCanel.Size = New System.Drawing.Size(75, 23)
-        Me.bCanel.TabIndex = 4
-        Me.bCanel.Text = "Cancel"
-        Me.bCanel.UseVisualStyleBackColor = True
+        Me.bCancel.Location = New System.Drawing.Point(370, 505)
+        Me.bCancel.Name = "bCancel"
+        Me.bCancel.Size = New System.Drawing.Size(75, 23)
+        Me.bCancel.TabIndex = 4
+        Me.bCancel.Text = "Cancel"
+        Me.bCancel.UseVisualStyleBackColor = True
         '
         'cbbProductName
         '
@@ -910,7 +910,7 @@ Partial Class DeviceInformation
         Me.Controls.Add(Me.lConfigDateMsg)
         Me.Controls.Add(Me.bOkay)
         Me.Controls.Add(Me.cbbProductName)
-        Me.Controls.Add(Me.bCanel)
+        Me.Controls.Add(Me.bCancel)
         Me.Controls.Add(Me.gbDeviceOptions)
         Me.Controls.Add(Me.GroupBox2)
         Me.Name = "DeviceInformation"
@@ -977,7 +977,7 @@ Partial Class DeviceInformation
     Friend WithEvents lCode45 As System.Windows.Forms.Label
     Friend WithEvents lCode23 As System.Windows.Forms.Label
     Friend WithEvents lCode01 As System.Windows.Forms.Label
-    Friend WithEvents bCanel As System.Windows.Forms.Button
+    Friend WithEvents bCancel As System.Windows.Forms.Button
     Friend WithEvents cbbProductName As System.Windows.Forms.ComboBox
     Friend WithEvents tbCopyrightMessage As System.Windows.Forms.TextBox
     Friend WithEvents Label21 As System.Windows.Forms.Label

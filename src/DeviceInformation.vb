@@ -457,7 +457,7 @@ Public Class DeviceInformation
 
     End Sub
 
-    Private Sub bCanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCanel.Click
+    Private Sub bCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bCancel.Click
         SerialNumberAllocated = False
         CopyrightYear = LastCopyrightYear
         Copyright = LastCopyright

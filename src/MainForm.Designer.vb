@@ -47,7 +47,7 @@ Partial Class MainForm
         Me.pbChannel2 = New System.Windows.Forms.ProgressBar()
         Me.tbChannelData1 = New System.Windows.Forms.TextBox()
         Me.pbChannel1 = New System.Windows.Forms.ProgressBar()
-        Me.tbDevicId = New System.Windows.Forms.TextBox()
+        Me.tbDeviceId = New System.Windows.Forms.TextBox()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -411,16 +411,16 @@ Partial Class MainForm
         Me.pbChannel1.Step = 1
         Me.pbChannel1.TabIndex = 1
         '
-        'tbDevicId
+        'tbDeviceId
         '
-        Me.tbDevicId.BackColor = System.Drawing.SystemColors.ActiveCaption
-        Me.tbDevicId.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.tbDevicId.ForeColor = System.Drawing.SystemColors.HighlightText
-        Me.tbDevicId.Location = New System.Drawing.Point(30, 37)
-        Me.tbDevicId.Name = "tbDevicId"
-        Me.tbDevicId.Size = New System.Drawing.Size(416, 35)
-        Me.tbDevicId.TabIndex = 1
-        Me.tbDevicId.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.tbDeviceId.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.tbDeviceId.Font = New System.Drawing.Font("Arial", 18.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbDeviceId.ForeColor = System.Drawing.SystemColors.HighlightText
+        Me.tbDeviceId.Location = New System.Drawing.Point(30, 37)
+        Me.tbDeviceId.Name = "tbDeviceId"
+        Me.tbDeviceId.Size = New System.Drawing.Size(416, 35)
+        Me.tbDeviceId.TabIndex = 1
+        Me.tbDeviceId.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'MenuStrip1
         '
@@ -929,7 +929,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.tbSystemInformation)
         Me.Controls.Add(Me.tbADSettings)
         Me.Controls.Add(Me.tbTxData)
-        Me.Controls.Add(Me.tbDevicId)
+        Me.Controls.Add(Me.tbDeviceId)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.MenuStrip1)
         Me.MainMenuStrip = Me.MenuStrip1
@@ -954,7 +954,7 @@ Partial Class MainForm
     Friend WithEvents pbChannel2 As System.Windows.Forms.ProgressBar
     Friend WithEvents tbChannelData1 As System.Windows.Forms.TextBox
     Friend WithEvents pbChannel1 As System.Windows.Forms.ProgressBar
-    Friend WithEvents tbDevicId As System.Windows.Forms.TextBox
+    Friend WithEvents tbDeviceId As System.Windows.Forms.TextBox
     Friend WithEvents buttonZero As System.Windows.Forms.Button
     Friend WithEvents cbLiveUpdate As System.Windows.Forms.CheckBox
     Friend WithEvents buttonStartStop As System.Windows.Forms.Button

@@ -522,7 +522,7 @@ Public Class MainForm
         '--------------------------------------------------------------------------------------------
         ReadSystemInformation = XPVnReadSystemInfo
         ' Device is still -5 here, so these values describe the no-device state.
-        tbDevicId.Text = MyXPVn_Support.GetDeviceName(Device)    'Retrieve device identity string
+        tbDeviceId.Text = MyXPVn_Support.GetDeviceName(Device)    'Retrieve device identity string
         HeadingMsg = "XPVTEST"
         ModelNumber = MyXPVn_Support.DeviceToModelNumber(Device)
         SerialNumber = DefaultSerialNumber
@@ -635,7 +635,7 @@ Public Class MainForm
         LastDevice = Dcode
         ' DeviceFound is set for codes 2 and above and is never cleared here.
         If Dcode >= XPV6 Then DeviceFound = True
-        tbDevicId.Text = MyXPVn_Support.GetDeviceName(Dcode)    'Retrieve device identity string
+        tbDeviceId.Text = MyXPVn_Support.GetDeviceName(Dcode)    'Retrieve device identity string
         ModelNumber = MyXPVn_Support.DeviceToModelNumber(Dcode)   ' Set the model number global parameter
         ManufacturerName = MyXPVn_Support.DeviceToManufacturer(Dcode) 'Set the manufacturer
         If Dcode > Connected Then      ' -4 is passive mode (listen) which means the PC will not drive any data or be in control if there is a device attached.
@@ -2223,7 +2223,7 @@ Public Class MainForm
         USBConnectionTimer.Enabled = True
         MyXPVn_Support.InitialiseDefaultData()
         ReadSystemInformation = XPVnReadSystemInfo
-        tbDevicId.Text = MyXPVn_Support.GetDeviceName(Device)    'Retrieve device identity string
+        tbDeviceId.Text = MyXPVn_Support.GetDeviceName(Device)    'Retrieve device identity string
         HeadingMsg = "XPVTEST"
         ModelNumber = MyXPVn_Support.DeviceToModelNumber(Device)
         SerialNumber = DefaultSerialNumber

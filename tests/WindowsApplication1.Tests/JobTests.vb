@@ -70,7 +70,7 @@ Public Class JobTests
         WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(),
                    Sub(Edit)
                        Edit.cbOption23.Checked = True
-                       Edit.bCanel.PerformClick()
+                       Edit.bCancel.PerformClick()
                    End Sub)
         Assert.That(Calibration_Date, [Is].EqualTo("01/01/2009"))
         Assert.That(Copyright, [Is].EqualTo("Copyright SampleCo 2009"))
@@ -107,7 +107,7 @@ Public Class JobTests
     Public Sub ADSettingsOpensAfterEditIsCancelledOnAnXPV8()
         Connect("xpv8_force2.txt")
         Access(4)
-        WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(), Sub(Edit) Edit.bCanel.PerformClick())
+        WhileModal(Of DeviceInformation)(Sub() Form.EditToolStripMenuItem.PerformClick(), Sub(Edit) Edit.bCancel.PerformClick())
         WhileModal(Of ADSettings)(Sub() Form.ADSettingsToolStripMenuItem.PerformClick(),
                    Sub(Settings) Assert.That(Settings.tbSamplesMAX1402.Text, [Is].EqualTo("1200")))
     End Sub

@@ -4,7 +4,7 @@ Public Class StartTests
     <Test>
     Public Sub WithNoUnitTheMainWindowPollsAndSaysNotFound()
         Pump(0.5)
-        Assert.That(Form.tbDevicId.Text, [Is].EqualTo("NO USB DEVICE FOUND"))
+        Assert.That(Form.tbDeviceId.Text, [Is].EqualTo("NO USB DEVICE FOUND"))
         Assert.That(Form.Text, Does.Contain("Interface Unit [NOT FOUND]"))
         Assert.That(Form.USBConnectionTimer.Enabled, [Is].True)
     End Sub

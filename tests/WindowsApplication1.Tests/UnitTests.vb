@@ -10,7 +10,7 @@ Public Class UnitTests
         Connect("xpv7_force2.txt")
         Assert.That(Device, [Is].EqualTo(Force_2_200Hz))
         Assert.That(Form.Text, Does.Contain("[Model: XPV7 Version: 2.5.07 S/N: 0042]"))
-        Assert.That(Form.tbDevicId.Text, [Is].EqualTo("Force 2  200Hz TREADMILL"))
+        Assert.That(Form.tbDeviceId.Text, [Is].EqualTo("Force 2  200Hz TREADMILL"))
         Assert.That(Form.buttonStartStop.Enabled, [Is].True)
     End Sub
 
@@ -19,7 +19,7 @@ Public Class UnitTests
         Connect("xpv8_force2.txt")
         Assert.That(Device, [Is].EqualTo(Force_2_1000Hz_XPV8))
         Assert.That(Form.Text, Does.Contain("[Model: XPV8 Version: 2.5.07 S/N: 0043]"))
-        Assert.That(Form.tbDevicId.Text, [Is].EqualTo("Force 2 XPV8  1000Hz TREADMILL"))
+        Assert.That(Form.tbDeviceId.Text, [Is].EqualTo("Force 2 XPV8  1000Hz TREADMILL"))
     End Sub
 
     <Test>
@@ -123,7 +123,7 @@ Public Class UnitTests
         Dim Unit As String = UnitCopy("xpv7_force2.txt")
         Connect(Unit)
         IO.File.Move(Unit, Unit & ".away")
-        Assert.That(Pump(5, Function() Form.tbDevicId.Text = "NO USB DEVICE FOUND" AndAlso Not WasConnected), "device box shows " & Form.tbDevicId.Text)
+        Assert.That(Pump(5, Function() Form.tbDeviceId.Text = "NO USB DEVICE FOUND" AndAlso Not WasConnected), "device box shows " & Form.tbDeviceId.Text)
         Assert.That(Form.Text, Does.Contain("Interface Unit [NOT FOUND]"))
         IO.File.Move(Unit & ".away", Unit)
         Assert.That(Pump(30, Function() WasConnected AndAlso Device = Force_2_200Hz), "not reconnected")
